@@ -4,6 +4,209 @@ Namespace NordeRia
 Partial Public Class main_form
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' Where settings.ini is read at start and written on close.
+    ''' </summary>
+    Friend Shared Function SettingsPath() As String
+        Dim croot As String 'Path config. file
+        ' On Windows Vista and later (major version 6+), an install under Program Files gets
+        ' its settings.ini in the common application data folder under 7GIF. Any other
+        ' location keeps the file beside the executable.
+        If Environment.OSVersion.Version.Major >= 6 Then
+            If My.Application.Info.DirectoryPath.IndexOf(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)) > -1 Then 'Verifica se l'app base è su una cartella di sistema
+                If Not System.IO.Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\7GIF") Then 'verifica che la cartella per il config file sia stata gia creata
+                    System.IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\7GIF\") 'se no la crea
+                End If
+                croot = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\7GIF\settings.ini"
+            Else
+                croot = My.Application.Info.DirectoryPath & "\settings.ini" 'file su disco
+            End If
+        Else
+            croot = My.Application.Info.DirectoryPath & "\settings.ini" 'file su disco
+        End If
+        Return croot
+    End Function
+
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The form stays hidden until every setting has been applied, and Show is called near the
+        ' end.
+        Me.Hide()
+        ' In preload mode the form closes before any setting is read or any dialog is shown.
+        If Preloading = True Then
+            Application.DoEvents()
+            Close()
+            Exit Sub
+        End If
+        KeyPreview = True
+        ' One buffer is reused for every read, so its text must be taken before the next call.
+        Dim nSize As New System.Text.StringBuilder(255)
+        Dim IniPath As String = SettingsPath()
+        ' BGColor holds a signed ARGB integer. The default -1 is opaque white.
+        GetPrivateProfileString("Settings", "BGColor", "-1", nSize, nSize.Capacity, IniPath)
+        PictureBox1.BackColor = Color.FromArgb(CInt(nSize.ToString))
+        GetPrivateProfileString("Settings", "SaveHW", "True", nSize, nSize.Capacity, IniPath)
+        SaveHW = nSize.ToString
+        If SaveHW = True Then
+            GetPrivateProfileString("Window", "Height", "442", nSize, nSize.Capacity, IniPath)
+            Height = nSize.ToString
+            GetPrivateProfileString("Window", "Width", "477", nSize, nSize.Capacity, IniPath)
+            Width = nSize.ToString
+        Else
+            Height = 442
+            Width = 477
+        End If
+        GetPrivateProfileString("Settings", "SaveXY", "True", nSize, nSize.Capacity, IniPath)
+        SaveXY = nSize.ToString
+        If SaveXY = True Then
+            GetPrivateProfileString("Window", "Top", CStr((My.Computer.Screen.Bounds.Height - Height) / 2), nSize, nSize.Capacity, IniPath)
+            Top = nSize.ToString
+            GetPrivateProfileString("Window", "Left", CStr((My.Computer.Screen.Bounds.Width - Width) / 2), nSize, nSize.Capacity, IniPath)
+            Left = nSize.ToString
+        Else
+            Top = CInt((My.Computer.Screen.Bounds.Height - Height) / 2)
+            Left = CInt((My.Computer.Screen.Bounds.Width - Width) / 2)
+        End If
+        GetPrivateProfileString("Settings", "Reposition", "True", nSize, nSize.Capacity, IniPath)
+        Reposition = nSize.ToString
+        GetPrivateProfileString("Settings", "UsePreload", "False", nSize, nSize.Capacity, IniPath)
+        UsePreload = nSize.ToString
+        GetPrivateProfileString("Settings", "UseAERO", "True", nSize, nSize.Capacity, IniPath)
+        UseAERO = nSize.ToString
+        Application.DoEvents()
+        If UseAERO = True And Aero.IsAEROAvailable = True Then
+            BackColor = Color.Black
+            Aero.AeroGlassFX(Handle, 0, 0, 0, 37)
+        End If
+        ' The parent of a specific culture is its neutral culture, so it-IT and it-CH both give
+        ' "it". Any other language falls back to English.
+        Dim lang As String
+        If My.Application.UICulture.Parent.ToString = "it" Then
+            lang = "it"
+        ElseIf My.Application.UICulture.Parent.ToString = "fr" Then
+            lang = "fr"
+        ElseIf My.Application.UICulture.Parent.ToString = "es" Then
+            lang = "es"
+        Else
+            lang = "en"
+        End If
+        GetPrivateProfileString("Settings", "Language", lang, nSize, nSize.Capacity, IniPath)
+        LanguageManager.Language = nSize.ToString
+        GetPrivateProfileString("Window", "State", "0", nSize, nSize.Capacity, IniPath)
+        WindowState = nSize.ToString
+        ' Major and Minor are joined as digits and cut to two, so 6.1 gives 61 and 10.0 gives 10.
+        Dim WinVersion As Integer = CInt(CStr(Environment.OSVersion.Version.Major) & CStr(Environment.OSVersion.Version.Minor))
+        If Len(WinVersion.ToString) > 2 Then WinVersion = WinVersion.ToString.Remove(2, 1)
+        GetPrivateProfileString("Settings", "AlwaysOnTop", "False", nSize, nSize.Capacity, IniPath)
+        TopMost = nSize.ToString
+        If TopMost = True Then
+            ToolStriptopmost.Image = My.Resources.topmost_active
+            WindowAlwaysOnTopToolStripMenuItem.Image = My.Resources.topmost_active
+        End If
+        GetPrivateProfileString("Settings", "PauseOnLostFocus", "False", nSize, nSize.Capacity, IniPath)
+        PauseOnLostFocus = nSize.ToString
+        GetPrivateProfileString("Settings", "HideToolbar", "False", nSize, nSize.Capacity, IniPath)
+        HideToolbar = nSize.ToString
+        If HideToolbar = True Then
+            ' Gives the 37 pixels of the toolbar strip back to the image area.
+            PictureBox1.Height = PictureBox1.Height + 37
+            ToolBar.Visible = False
+            ToolStripMenuItemHidetoolbarContext.Image = My.Resources.showtoolbar
+            If UseAERO = True And Aero.IsAEROAvailable = True And FormBorderStyle = Windows.Forms.FormBorderStyle.Sizable Then
+                Aero.AeroGlassFX(Handle, 0, 0, 0, 0)
+                BackColor = Color.AliceBlue
+            End If
+        End If
+        If WinVersion >= 61 Then
+            GetPrivateProfileString("Settings", "UseJumpList", "0", nSize, nSize.Capacity, IniPath)
+        Else
+            GetPrivateProfileString("Settings", "UseJumpList", "-1", nSize, nSize.Capacity, IniPath)
+        End If
+        UseJumpList = nSize.ToString
+        GetPrivateProfileString("Settings", "Zoom", "100", nSize, nSize.Capacity, IniPath)
+        NewZoom = nSize.ToString
+        GetPrivateProfileString("Settings", "UseTaskToolBar", "True", nSize, nSize.Capacity, IniPath)
+        UseTaskToolBar = nSize.ToString
+        GetPrivateProfileString("Settings", "Playlist_size", "160", nSize, nSize.Capacity, IniPath)
+        Playlist_width = nSize.ToString
+        GetPrivateProfileString("Settings", "Resize", "0", nSize, nSize.Capacity, IniPath)
+        WResize = nSize.ToString
+        GetPrivateProfileString("Settings", "Loop", "True", nSize, nSize.Capacity, IniPath)
+        LoopAnim = nSize.ToString
+        GetPrivateProfileString("Settings", "OSD", "True", nSize, nSize.Capacity, IniPath)
+        OSD = nSize.ToString
+        GetPrivateProfileString("Settings", "Ss_fs", "False", nSize, nSize.Capacity, IniPath)
+        Slideshow_fullscreen = nSize.ToString
+        GetPrivateProfileString("Settings", "Ss_ra", "1", nSize, nSize.Capacity, IniPath)
+        Slideshow_repeat = nSize.ToString
+        GetPrivateProfileString("Settings", "Quality", "0", nSize, nSize.Capacity, IniPath)
+        GIFInterpolation = nSize.ToString
+        GetPrivateProfileString("Settings", "AddToPlaylist", "False", nSize, nSize.Capacity, IniPath)
+        AddToPlaylist = nSize.ToString
+        ' The frame timer is restarted by its own callback after each frame.
+        FrameTimer = New System.Timers.Timer
+        FrameTimer.AutoReset = False
+        AddHandler FrameTimer.Elapsed, AddressOf FrameTimer_callback
+        If WinVersion >= 61 Then 'Thumbnail toolbar buttons exist from Windows 7 on
+            thumbButtonPlayPause = New ThumbnailToolBarButton(Drawing.Icon.FromHandle(My.Resources.play.GetHicon), LanguageManager.GetLanguageString(101))
+            AddHandler thumbButtonPlayPause.Click, AddressOf thumbButtonPlayPause_Click
+            thumbButtonPrev = New ThumbnailToolBarButton(Drawing.Icon.FromHandle(My.Resources.file_prev.GetHicon), LanguageManager.GetLanguageString(113))
+            AddHandler thumbButtonPrev.Click, AddressOf thumbButtonPrev_Click
+            thumbButtonNext = New ThumbnailToolBarButton(Drawing.Icon.FromHandle(My.Resources.file_next.GetHicon), LanguageManager.GetLanguageString(114))
+            AddHandler thumbButtonNext.Click, AddressOf thumbButtonNext_Click
+            TaskbarManager.Instance.ThumbnailToolBars.AddButtons(Handle, thumbButtonPlayPause, thumbButtonPrev, thumbButtonNext)
+            Application.DoEvents()
+            thumbButtonPlayPause.Enabled = False 'Toolbar buttons are disabled at the startup
+            thumbButtonPrev.Enabled = False
+            thumbButtonNext.Enabled = False
+            thumbButtonPlayPause.Visible = UseTaskToolBar
+            thumbButtonPrev.Visible = UseTaskToolBar
+            thumbButtonNext.Visible = UseTaskToolBar
+        Else
+            UseTaskToolBar = False
+        End If
+        ' The jump list is built only while .gif files are associated with this program.
+        If Microsoft.Win32.Registry.GetValue("HKEY_CLASSES_ROOT\.gif", "", Nothing) = appId Then
+            Associated = True
+        End If
+        ' Timer_language calls ChangeLanguage once the window is up.
+        Timer_language.Enabled = True
+        If FileOpen <> "" Then
+            OpenGIF(FileOpen, False)
+        End If
+        Show()
+        If WinVersion >= 61 Then
+            windowsTaskbar = TaskbarManager.Instance
+            windowsTaskbar.ApplicationId = appId
+            jumpList = Microsoft.WindowsAPICodePack.Taskbar.JumpList.CreateJumpList()
+            Application.DoEvents()
+            If Associated = True Then
+                ' UseJumpList 0 shows recent files, 1 tasks only, 2 recent files and tasks.
+                If UseJumpList = 0 Then
+                    jumpList.ClearAllUserTasks()
+                    jumpList.KnownCategoryToDisplay = JumpListKnownCategoryType.Recent
+                    jumpList.Refresh()
+                End If
+                If UseJumpList = 1 Then
+                    jumpList.ClearAllUserTasks()
+                    jumpList.KnownCategoryToDisplay = JumpListKnownCategoryType.Neither
+                End If
+                If UseJumpList = 2 Then
+                    jumpList.ClearAllUserTasks()
+                    jumpList.KnownCategoryToDisplay = JumpListKnownCategoryType.Recent
+                End If
+                If UseJumpList >= 1 Then
+                    jumpList.AddUserTasks(New JumpListLink(Application.ExecutablePath, LanguageManager.GetLanguageString(132)) With {.Arguments = "-update", .IconReference = New IconReference(Application.ExecutablePath, 0)})
+                    jumpList.AddUserTasks(New JumpListLink(Application.ExecutablePath, LanguageManager.GetLanguageString(133)) With {.Arguments = "-options", .IconReference = New IconReference(Application.ExecutablePath, 0)})
+                    jumpList.AddUserTasks(New JumpListLink(Application.ExecutablePath, LanguageManager.GetLanguageString(134)) With {.Arguments = "-about", .IconReference = New IconReference(Application.ExecutablePath, 0)})
+                End If
+                jumpList.Refresh()
+            End If
+        End If
+        If RunCommand <> "" Then
+            JumpListCommand(RunCommand)
+        End If
+    End Sub
+
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Settings are written only when no preload is in progress; otherwise the form closes
         ' without saving and the frame timer is left as is.
@@ -12,22 +215,7 @@ Partial Public Class main_form
             ' return at its first check.
             IsPlaying = False
             FrameTimer.Stop()
-            Dim croot As String 'Path config. file
-            ' On Windows Vista and later (major version 6+), an install under Program Files gets
-            ' its settings.ini in the common application data folder under 7GIF. Any other
-            ' location keeps the file beside the executable.
-            If Environment.OSVersion.Version.Major >= 6 Then
-                If My.Application.Info.DirectoryPath.IndexOf(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)) > -1 Then 'Verifica se l'app base è su una cartella di sistema
-                    If Not System.IO.Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\7GIF") Then 'verifica che la cartella per il config file sia stata gia creata
-                        System.IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\7GIF\") 'se no la crea
-                    End If
-                    croot = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\7GIF\settings.ini"
-                Else
-                    croot = My.Application.Info.DirectoryPath & "\settings.ini" 'file su disco
-                End If
-            Else
-                croot = My.Application.Info.DirectoryPath & "\settings.ini" 'file su disco
-            End If
+            Dim croot As String = SettingsPath() 'Path config. file
 
 
             ' A minimized window is saved as state 0 (Normal), so the next start never opens
@@ -93,7 +281,6 @@ Partial Public Class main_form
 
         End If
     End Sub
-    Private Declare Auto Function WritePrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
 
     ''' <summary>
     ''' The frame timer is a System.Timers.Timer, so this may run on a pool thread. It re-enters

@@ -131,6 +131,13 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property icon() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("icon", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+
         Friend ReadOnly Property info() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("info", resourceCulture)
@@ -379,6 +386,20 @@ Namespace My.Resources
         Friend ReadOnly Property video_option() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("video_option", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property whiteglow() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("whiteglow", resourceCulture)
+                Return CType(obj,System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property world() As System.Drawing.Bitmap
+            Get
+                Dim obj As Object = ResourceManager.GetObject("world", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
             End Get
         End Property

@@ -1,4 +1,4 @@
-Namespace WindowsGifPlayer
+Namespace NordeRia
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class About
     Inherits System.Windows.Forms.Form

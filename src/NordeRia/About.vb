@@ -1,4 +1,4 @@
-Namespace WindowsGifPlayer
+Namespace NordeRia
 Public NotInheritable Class About
 
     Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -20,11 +20,11 @@ Public NotInheritable Class About
             MyArchitecture = "32bit (x86)"
         End If
 
-        If main_form.Language = "en" Then
+        If LanguageManager.Language = "en" Then
             Me.Text = "About " & My.Application.Info.ProductName & ".."
             LabelProductName.Text = My.Application.Info.ProductName
             LabelVersion.Text = "Version " & My.Application.Info.Version.ToString
-            ' This shows the thread's UI culture, which can differ from main_form.Language, the
+            ' This shows the thread's UI culture, which can differ from LanguageManager.Language, the
             ' value that picks the strings here.
             LabelLang.Text = "Language: " & My.Application.UICulture.NativeName
             LabelArchitecture.Text = "Architecture: " & MyArchitecture
@@ -38,7 +38,7 @@ Public NotInheritable Class About
             Button3.Text = "Close"
         End If
 
-        If main_form.Language = "it" Then
+        If LanguageManager.Language = "it" Then
             Me.Text = "Informazioni su " & My.Application.Info.ProductName & ".."
             LabelProductName.Text = My.Application.Info.ProductName
             LabelVersion.Text = "Versione " & My.Application.Info.Version.ToString
@@ -54,7 +54,7 @@ Public NotInheritable Class About
             Button3.Text = "Chiudi"
         End If
 
-        If main_form.Language = "fr" Then
+        If LanguageManager.Language = "fr" Then
             Me.Text = "Informations sur " & My.Application.Info.ProductName & ".."
             LabelProductName.Text = My.Application.Info.ProductName
             LabelVersion.Text = "Version " & My.Application.Info.Version.ToString
@@ -70,7 +70,7 @@ Public NotInheritable Class About
             Button3.Text = "Fermer"
         End If
 
-        If main_form.Language = "es" Then
+        If LanguageManager.Language = "es" Then
             Me.Text = "Informaciones sobre " & My.Application.Info.ProductName & ".."
             LabelProductName.Text = My.Application.Info.ProductName
             LabelVersion.Text = "Versión " & My.Application.Info.Version.ToString
@@ -92,10 +92,10 @@ Public NotInheritable Class About
         Me.Close()
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' Only Italian has its own pages. English, French and Spanish all open the English pages.
         ' The link handlers below follow the same rule.
-        If main_form.Language = "it" Then
+        If LanguageManager.Language = "it" Then
             ' Starting a process with a URL passes it to the shell, which opens the default
             ' browser.
             System.Diagnostics.Process.Start("http://it.brightway-studio.example/")
@@ -104,29 +104,29 @@ Public NotInheritable Class About
         End If
     End Sub
 
-    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
-        If main_form.Language = "it" Then
+    Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
+        If LanguageManager.Language = "it" Then
             System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/it/")
         Else
             System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/en/")
         End If
     End Sub
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
-        If main_form.Language = "it" Then
+        If LanguageManager.Language = "it" Then
             System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/it/donations.htm")
         Else
             System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/en/donations.htm")
         End If
     End Sub
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
-        If main_form.Language = "it" Then
+        If LanguageManager.Language = "it" Then
             System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/it/log.html")
         Else
             System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/en/log.html")
         End If
     End Sub
     Private Sub LinkLabel5_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
-        If main_form.Language = "it" Then
+        If LanguageManager.Language = "it" Then
             System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/it/shortcuts.html")
         Else
             System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/en/shortcuts.html")

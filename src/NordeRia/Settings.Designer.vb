@@ -1,4 +1,4 @@
-Namespace DorbeLor
+Namespace NordeRia
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class settings
     Inherits System.Windows.Forms.Form

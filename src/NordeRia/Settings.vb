@@ -3,7 +3,7 @@ Imports Microsoft.WindowsAPICodePack.Shell
 Imports Microsoft.Win32
 Imports System.Runtime.InteropServices
 
-Namespace DorbeLor
+Namespace NordeRia
 ''' <summary>
 ''' Settings dialog. Most options are copied from main_form on load and written back only by OK, but
 ''' the language changes live as soon as ComboBox1 changes, so Cancel and closing the window must
