@@ -1,0 +1,155 @@
+Imports System.Threading
+Imports System.Collections.Concurrent
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Test helper: the program runs its windows on one thread, so every test's window work is queued
+''' to one thread here too, which pumps messages while a test waits.
+''' </summary>
+Public Module Ui
+    Private ReadOnly work As New BlockingCollection(Of Action)
+    Private uiThread As Thread
+
+    Public Sub Run(ByVal body As Action)
+        If uiThread Is Nothing Then
+            uiThread = New Thread(Sub()
+                                      For Each a As Action In work.GetConsumingEnumerable()
+                                          a()
+                                      Next
+                                  End Sub)
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.IsBackground = True
+            uiThread.Start()
+        End If
+        Dim failure As Exception = Nothing
+        Using done As New ManualResetEventSlim()
+            work.Add(Sub()
+                         Try
+                             body()
+                         Catch ex As Exception
+                             failure = ex
+                         End Try
+                         done.Set()
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
+    End Sub
+
+    ''' <summary>Processes window messages until the condition holds or the time is up.</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal ms As Integer = 5000) As Boolean
+        Dim clock = Diagnostics.Stopwatch.StartNew()
+        Do
+            Application.DoEvents()
+            If condition() Then Return True
+            Thread.Sleep(10)
+        Loop While clock.ElapsedMilliseconds < ms
+        Return condition()
+    End Function
+
+    Public Sub Pump(ByVal ms As Integer)
+        WaitFor(Function() False, ms)
+    End Sub
+
+    ''' <summary>The program's main window, created and shown as My.Application does.</summary>
+    Public Function StartForm(Optional ByVal fileOpen As String = "", Optional ByVal runCommand As String = "") As main_form
+        main_form.FileOpen = fileOpen
+        main_form.RunCommand = runCommand
+        Dim f As main_form = My.MyProject.Forms.main_form
+        f.Show()
+        Pump(700)
+        Return f
+    End Function
+
+    Public Sub CloseForm(ByVal f As main_form)
+        If Not f.IsDisposed Then f.Close()
+        Pump(50)
+        main_form.gif = Nothing
+        main_form.FileOpen = ""
+        main_form.RunCommand = ""
+    End Sub
+
+    ''' <summary>Acts on the next window that opens and matches, as a user would on a dialog.</summary>
+    Public Sub WhenOpen(ByVal matches As Func(Of Form, Boolean), ByVal act As Action(Of Form))
+        Dim t As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If f.Visible AndAlso matches(f) Then
+                                       t.Stop()
+                                       t.Dispose()
+                                       act(f)
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>Answers the next message box with the button that has this text; returns what it said.</summary>
+    Public Function AnswerMessage(ByVal button As String) As Func(Of String)
+        Dim said As String = Nothing
+        WhenOpen(Function(f) f.GetType().Name = "MessageBoxForm",
+                 Sub(f)
+                     said = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+                     Press(f, button)
+                 End Sub)
+        Return Function() said
+    End Function
+
+    Public Sub Press(ByVal parent As Control, ByVal text As String)
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = text Then
+                DirectCast(c, Button).PerformClick()
+                Exit Sub
+            End If
+            Press(c, text)
+        Next
+    End Sub
+
+    ''' <summary>A GIF with the given frames, each a solid colour, with delays in 1/100 s.</summary>
+    Public Function MakeGif(ByVal path As String, ByVal frames As Integer, Optional ByVal delay As Integer = 5) As String
+        Dim data As New List(Of Byte)(New Byte() {&H47, &H49, &H46, &H38, &H39, &H61, 16, 0, 16, 0, &HF1, 0, 0,
+                                                  255, 0, 0, 0, 0, 255, 0, 255, 0, 255, 255, 255,
+                                                  &H21, &HFF, 11, &H4E, &H45, &H54, &H53, &H43, &H41, &H50, &H45, &H32, &H2E, &H30, 3, 1, 0, 0, 0})
+        For i As Integer = 0 To frames - 1
+            data.AddRange(New Byte() {&H21, &HF9, 4, 0, CByte(delay), 0, 0, 0, &H2C, 0, 0, 0, 0, 16, 0, 16, 0, 0})
+            ' LZW data: minimum code size 2, then clear, 256 pixels of colour (i mod 4), end.
+            data.AddRange(Lzw(CByte(i Mod 4)))
+        Next
+        data.Add(&H3B)
+        File.WriteAllBytes(path, data.ToArray())
+        Return path
+    End Function
+
+    Private Function Lzw(ByVal colour As Byte) As Byte()
+        ' Code size 3 bits throughout: clear (4), then one literal per pixel with a clear every
+        ' few codes so the table never grows past 3-bit codes, then end (5).
+        Dim codes As New List(Of Integer)
+        For p As Integer = 0 To 255
+            If p Mod 2 = 0 Then codes.Add(4)
+            codes.Add(colour)
+        Next
+        codes.Add(5)
+        Dim bits As New List(Of Byte)
+        Dim acc As Integer = 0, n As Integer = 0
+        For Each c As Integer In codes
+            acc = acc Or (c << n)
+            n += 3
+            While n >= 8
+                bits.Add(CByte(acc And 255))
+                acc >>= 8
+                n -= 8
+            End While
+        Next
+        If n > 0 Then bits.Add(CByte(acc And 255))
+        Dim result As New List(Of Byte) From {2}
+        For i As Integer = 0 To bits.Count - 1 Step 255
+            Dim len As Integer = Math.Min(255, bits.Count - i)
+            result.Add(CByte(len))
+            result.AddRange(bits.GetRange(i, len))
+        Next
+        result.Add(0)
+        Return result.ToArray()
+    End Function
+End Module
