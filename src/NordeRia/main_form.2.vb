@@ -284,13 +284,14 @@ Partial Public Class main_form
 
     ''' <summary>
     ''' The frame timer is a System.Timers.Timer, so this may run on a pool thread. It re-enters
-    ''' itself on the UI thread, and any exception from Invoke is discarded.
+    ''' itself on the UI thread through the picture box it checked, and any exception from Invoke
+    ''' is discarded.
     ''' </summary>
     Private Sub ShowGif()
         If PictureBox1.InvokeRequired Then
             Dim d As New ShowGIFCallback(AddressOf ShowGif)
             Try
-                Me.Invoke(d)
+                PictureBox1.Invoke(d)
             Catch ex As Exception
 
             End Try

@@ -89,9 +89,9 @@ Partial Public Class main_form
 
             End If
             Dim originaltitle As String
-            ' The file name is the text after the last backslash. No other separator is
-            ' recognised.
-            Dim spl() = FileToBeOpened.Split(New Char() {"\"c})
+            ' The file name is the text after the last backslash, or the last separator of the
+            ' system the program runs on.
+            Dim spl() = FileToBeOpened.Split(New Char() {"\"c, Path.DirectorySeparatorChar})
 
             originaltitle = spl.GetValue(spl.Length - 1)
             main_form.SalvaFotogrammaAttualeToolStripMenuItem.Enabled = True
@@ -254,6 +254,13 @@ Partial Public Class main_form
                 times = gif.GetPropertyItem(20736)
                 Dim pos As Integer = 0
                 For i As Integer = 0 To gif.GetFrameCount(FrameDimension.Time) - 1
+                    ' Where the property holds only the active frame's delay (libgdiplus), each
+                    ' frame is selected in turn to read its own.
+                    If times.Value.Length < pos + 4 Then
+                        gif.SelectActiveFrame(FrameDimension.Time, i)
+                        times = gif.GetPropertyItem(20736)
+                        pos = 0
+                    End If
                     interval.Items.Add(BitConverter.ToInt32(times.Value, pos))
                     pos = pos + 4
                 Next

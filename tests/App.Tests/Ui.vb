@@ -32,7 +32,7 @@ Public Module Ui
                          End Try
                          done.Set()
                      End Sub)
-            done.Wait()
+            If Not done.Wait(60000) Then Throw New TimeoutException("The window thread did not come back (a dialog left open?)")
         End Using
         If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
