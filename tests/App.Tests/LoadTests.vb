@@ -15,19 +15,17 @@ Public Class LoadTests
             "Zoom=150" & vbCrLf & "UseTaskToolBar=False" & vbCrLf & "Loop=False" & vbCrLf & "OSD=False" & vbCrLf & "Ss_fs=True" & vbCrLf & "Ss_ra=3" & vbCrLf &
             "Quality=7" & vbCrLf & "AddToPlaylist=True" & vbCrLf)
         Dim before = File.ReadAllText(ini)
-        Ui.Run(Sub()
-                   Dim f = Ui.StartForm()
-                   Assert.Equal(Color.Black.ToArgb(), f.PictureBox1.BackColor.ToArgb())
-                   Assert.Equal(New Point(50, 40), f.Location)
-                   Assert.Equal(New Size(600, 500), f.Size)
-                   Assert.True(f.TopMost)
-                   Assert.False(f.ToolBar.Visible)
-                   Assert.True(main_form.HideToolbar And main_form.PauseOnLostFocus And main_form.UsePreload And main_form.AddToPlaylist And main_form.Slideshow_fullscreen)
-                   Assert.False(main_form.Reposition Or main_form.UseAERO Or main_form.UseTaskToolBar Or main_form.LoopAnim Or main_form.OSD)
-                   Assert.Equal({1, 2, 150, 3, 7}, {main_form.WResize, main_form.UseJumpList, main_form.NewZoom, main_form.Slideshow_repeat, main_form.GIFInterpolation})
-                   Assert.Equal("en", LanguageManager.Language)
-                   Ui.CloseForm(f)
-               End Sub)
+        Ui.WithForm(Sub(f)
+            Assert.Equal(Color.Black.ToArgb(), f.PictureBox1.BackColor.ToArgb())
+            Assert.Equal(New Point(50, 40), f.Location)
+            Assert.Equal(New Size(600, 500), f.Size)
+            Assert.True(f.TopMost)
+            Assert.False(f.ToolBar.Visible)
+            Assert.True(main_form.HideToolbar And main_form.PauseOnLostFocus And main_form.UsePreload And main_form.AddToPlaylist And main_form.Slideshow_fullscreen)
+            Assert.False(main_form.Reposition Or main_form.UseAERO Or main_form.UseTaskToolBar Or main_form.LoopAnim Or main_form.OSD)
+            Assert.Equal({1, 2, 150, 3, 7}, {main_form.WResize, main_form.UseJumpList, main_form.NewZoom, main_form.Slideshow_repeat, main_form.GIFInterpolation})
+            Assert.Equal("en", LanguageManager.Language)
+        End Sub)
         Assert.Equal(before, File.ReadAllText(ini))
         File.Delete(ini)
     End Sub
@@ -35,28 +33,24 @@ Public Class LoadTests
     <Fact>
     Public Sub PathGivenAtStartOpensAndPlays()
         Dim gif = Ui.MakeGif(Path.Combine(Dir, "anim one.gif"), 4)
-        Ui.Run(Sub()
-                   Dim f = Ui.StartForm(gif)
-                   Assert.Equal("anim one.gif - 7GIF", f.Text)
-                   Assert.False(f.LabelMain.Visible)
-                   Dim seen As New HashSet(Of Integer)
-                   Ui.WaitFor(Function() seen.Add(main_form.findex) AndAlso seen.Count = 4, 3000)
-                   Assert.Equal(4, seen.Count)
-                   Ui.CloseForm(f)
-               End Sub)
+        Ui.WithForm(Sub(f)
+            Assert.Equal("anim one.gif - 7GIF", f.Text)
+            Assert.False(f.LabelMain.Visible)
+            Dim seen As New HashSet(Of Integer)
+            Ui.WaitFor(Function() seen.Add(main_form.findex) AndAlso seen.Count = 4, 3000)
+            Assert.Equal(4, seen.Count)
+        End Sub, gif)
     End Sub
 
     <Fact>
     Public Sub NonGifPathLeavesTheEmptyLabel()
         Dim txt = Path.Combine(Dir, "note.gif")
         File.WriteAllText(txt, "not a picture")
-        Ui.Run(Sub()
-                   Dim f = Ui.StartForm(txt)
-                   Assert.True(f.LabelMain.Visible)
-                   Assert.Null(main_form.gif)
-                   Assert.False(f.ToolStripButtonPlayPause.Enabled)
-                   Ui.CloseForm(f)
-               End Sub)
+        Ui.WithForm(Sub(f)
+            Assert.True(f.LabelMain.Visible)
+            Assert.Null(main_form.gif)
+            Assert.False(f.ToolStripButtonPlayPause.Enabled)
+        End Sub, txt)
     End Sub
 
     <Fact>
@@ -73,5 +67,63 @@ Public Class LoadTests
                    End Try
                End Sub)
         Assert.False(File.Exists(ini))
+    End Sub
+End Class
+
+Public Class StartCommandTests
+    <Fact>
+    Public Sub OptionsAndAboutGivenAtStartOpenTheirDialogs()
+        For Each startCommand As String In {"-options", "-about"}
+            Dim opened As String = Nothing
+            Ui.Run(Sub()
+                       Ui.WhenOpen(Function(d) TypeOf d Is settings OrElse TypeOf d Is About,
+                                   Sub(d)
+                                       opened = d.GetType().Name
+                                       d.Close()
+                                   End Sub)
+                       Ui.WithForm(Sub(f) Assert.True(f.Visible), runCommand:=startCommand)
+                   End Sub)
+            Assert.Equal(If(startCommand = "-options", "settings", "About"), opened)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub UpdateGivenAtStartChecksForUpdates()
+        Dim said As Func(Of String) = Nothing
+        Ui.Run(Sub()
+                   said = Ui.AnswerMessage("OK")
+                   Ui.WithForm(Sub(f)
+                       Assert.True(Ui.WaitFor(Function() said() IsNot Nothing, 20000))
+                       Assert.True(Ui.WaitFor(Function() Not f.LabelUpdates.Visible))
+                   End Sub, runCommand:="-update")
+               End Sub)
+    End Sub
+End Class
+
+Public Class ThumbnailButtonTests
+    <Fact>
+    Public Sub ThumbnailButtonsPlayPauseAndChangeFile()
+        Dim dir = Path.Combine(Path.GetTempPath(), "7gif-thumbs")
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Dim first = Ui.MakeGif(Path.Combine(dir, "a.gif"), 3)
+        Dim second = Ui.MakeGif(Path.Combine(dir, "b.gif"), 2)
+        Dim ini = main_form.SettingsPath().Replace("\", "/")
+        File.WriteAllText(ini, "[Settings]" & vbCrLf & "AddToPlaylist=True" & vbCrLf & "Language=en" & vbCrLf)
+        Ui.WithForm(Sub(f)
+            main_form.thumbButtonPlayPause.PerformClick()
+            Assert.Equal("Play", f.ToolStripButtonPlayPause.Text)
+            Dim paused = main_form.findex
+            Ui.Pump(200)
+            Assert.Equal(paused, main_form.findex)
+            Assert.Equal("Play", main_form.thumbButtonPlayPause.Tooltip)
+            main_form.thumbButtonPlayPause.PerformClick()
+            Assert.Equal("Pause", f.ToolStripButtonPlayPause.Text)
+            main_form.thumbButtonNext.PerformClick()
+            Assert.Equal(second, main_form.FileOpen)
+            main_form.thumbButtonPrev.PerformClick()
+            Assert.Equal(first, main_form.FileOpen)
+        End Sub, first)
+        File.Delete(ini)
     End Sub
 End Class

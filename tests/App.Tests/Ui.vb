@@ -12,6 +12,10 @@ Public Module Ui
     Private uiThread As Thread
 
     Public Sub Run(ByVal body As Action)
+        If Thread.CurrentThread Is uiThread Then
+            body()
+            Return
+        End If
         If uiThread Is Nothing Then
             uiThread = New Thread(Sub()
                                       For Each a As Action In work.GetConsumingEnumerable()
@@ -61,6 +65,18 @@ Public Module Ui
         Pump(700)
         Return f
     End Function
+
+    ''' <summary>Runs a test's window work on a started main form, which is closed afterwards.</summary>
+    Public Sub WithForm(ByVal body As Action(Of main_form), Optional ByVal fileOpen As String = "", Optional ByVal runCommand As String = "")
+        Run(Sub()
+                Dim f = StartForm(fileOpen, runCommand)
+                Try
+                    body(f)
+                Finally
+                    CloseForm(f)
+                End Try
+            End Sub)
+    End Sub
 
     Public Sub CloseForm(ByVal f As main_form)
         If Not f.IsDisposed Then f.Close()
