@@ -98,38 +98,38 @@ Public NotInheritable Class About
         If LanguageManager.Language = "it" Then
             ' Starting a process with a URL passes it to the shell, which opens the default
             ' browser.
-            System.Diagnostics.Process.Start("http://it.brightway-studio.example/")
+            main_form.OpenAddress("http://it.brightway-studio.example/")
         Else
-            System.Diagnostics.Process.Start("http://www.brightway-studio.example/")
+            main_form.OpenAddress("http://www.brightway-studio.example/")
         End If
     End Sub
 
     Private Sub LinkLabel2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
         If LanguageManager.Language = "it" Then
-            System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/it/")
+            main_form.OpenAddress("http://apps.brightway-studio.example/7gif/it/")
         Else
-            System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/en/")
+            main_form.OpenAddress("http://apps.brightway-studio.example/7gif/en/")
         End If
     End Sub
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
         If LanguageManager.Language = "it" Then
-            System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/it/donations.htm")
+            main_form.OpenAddress("http://apps.brightway-studio.example/7gif/it/donations.htm")
         Else
-            System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/en/donations.htm")
+            main_form.OpenAddress("http://apps.brightway-studio.example/7gif/en/donations.htm")
         End If
     End Sub
     Private Sub LinkLabel4_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel4.LinkClicked
         If LanguageManager.Language = "it" Then
-            System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/it/log.html")
+            main_form.OpenAddress("http://apps.brightway-studio.example/7gif/it/log.html")
         Else
-            System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/en/log.html")
+            main_form.OpenAddress("http://apps.brightway-studio.example/7gif/en/log.html")
         End If
     End Sub
     Private Sub LinkLabel5_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel5.LinkClicked
         If LanguageManager.Language = "it" Then
-            System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/it/shortcuts.html")
+            main_form.OpenAddress("http://apps.brightway-studio.example/7gif/it/shortcuts.html")
         Else
-            System.Diagnostics.Process.Start("http://apps.brightway-studio.example/7gif/en/shortcuts.html")
+            main_form.OpenAddress("http://apps.brightway-studio.example/7gif/en/shortcuts.html")
         End If
     End Sub
 End Class

@@ -566,9 +566,9 @@ End Sub
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         ' The Italian page is used only for "it". Every other language gets the English page.
         If LanguageManager.Language = "it" Then
-            Process.Start("http://www.gifviewer-site.example/7gif/it/languages.html")
+            main_form.OpenAddress("http://www.gifviewer-site.example/7gif/it/languages.html")
         Else
-            Process.Start("http://www.gifviewer-site.example/7gif/en/languages.html")
+            main_form.OpenAddress("http://www.gifviewer-site.example/7gif/en/languages.html")
         End If
     End Sub
 

@@ -301,7 +301,7 @@ Partial Public Class main_form
             Else
                 ' Switches the shared image to frame findex; the following repaint draws that
                 ' frame.
-                gif.SelectActiveFrame(System.Drawing.Imaging.FrameDimension.Time, findex)
+                gif.SelectActiveFrame(GifFrameDimension, findex)
                 PictureBox1.Invalidate()
             End If
         End If
@@ -576,7 +576,7 @@ Partial Public Class main_form
             If e.KeyCode = Keys.Add Then Me.Zoom_plus_Click(Me, e)
             If e.KeyCode = Keys.Subtract Then Me.Zoom_min_Click(Me, e)
             ' Frame stepping and play/pause keys act only on pictures with more than one frame.
-            If gif.GetFrameCount(System.Drawing.Imaging.FrameDimension.Time) > 1 Then
+            If gif.GetFrameCount(GifFrameDimension) > 1 Then
                 If e.KeyCode = Keys.Up Then Me.next_frame_Click(Me, e)
                 If e.KeyCode = Keys.Down Then Me.prev_frame_Click(Me, e)
                 If e.KeyCode = Keys.Space Then
@@ -617,7 +617,7 @@ Partial Public Class main_form
             If HtmlCodeText <> "false" Then
                 If ShowMessage(Me, LanguageManager.GetLanguageString(194), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                     If HtmlCodeText.StartsWith("http://", StringComparison.OrdinalIgnoreCase) OrElse HtmlCodeText.StartsWith("https://", StringComparison.OrdinalIgnoreCase) Then
-                        Diagnostics.Process.Start(HtmlCodeText)
+                        OpenAddress(HtmlCodeText)
                     End If
                 End If
             Else
@@ -633,7 +633,7 @@ Partial Public Class main_form
                                  ByVal buttons As System.Windows.Forms.MessageBoxButtons, _
                                  ByVal icon As System.Windows.Forms.MessageBoxIcon) As Windows.Forms.DialogResult
         If Me.InvokeRequired Then
-            Return CStr(Me.Invoke(New ShowMessageInvoker(AddressOf ShowMessage), owner, message, buttons, icon))
+            Return CType(Me.Invoke(New ShowMessageInvoker(AddressOf ShowMessage), owner, message, buttons, icon), DialogResult)
         Else
             Return MessageBox.Show(owner, message, My.Application.Info.Title, buttons, icon)
         End If

@@ -135,7 +135,7 @@ Partial Public Class main_form
 
                 interval.Items.Clear()
                 Dim times As PropertyItem
-                If gif.GetFrameCount(Drawing.Imaging.FrameDimension.Time) > 1 Then
+                If gif.GetFrameCount(GifFrameDimension) > 1 Then
                     main_form.ToolStripButtonPlayPause.Text = LanguageManager.GetLanguageString(115)
                     main_form.ToolStripButtonPlayPause.Image = My.Resources.pause
                     If UseTaskToolBar Then
@@ -162,7 +162,7 @@ Partial Public Class main_form
                     main_form.AnimationOptionsToolStripMenuItem.DropDown.Enabled = False
                     main_form.IsPlaying = False
                 End If
-                fcount = gif.GetFrameCount(FrameDimension.Time)
+                fcount = gif.GetFrameCount(GifFrameDimension)
 
 
 
@@ -253,11 +253,11 @@ Partial Public Class main_form
                 ' form.
                 times = gif.GetPropertyItem(20736)
                 Dim pos As Integer = 0
-                For i As Integer = 0 To gif.GetFrameCount(FrameDimension.Time) - 1
+                For i As Integer = 0 To gif.GetFrameCount(GifFrameDimension) - 1
                     ' Where the property holds only the active frame's delay (libgdiplus), each
                     ' frame is selected in turn to read its own.
                     If times.Value.Length < pos + 4 Then
-                        gif.SelectActiveFrame(FrameDimension.Time, i)
+                        gif.SelectActiveFrame(GifFrameDimension, i)
                         times = gif.GetPropertyItem(20736)
                         pos = 0
                     End If

@@ -402,7 +402,7 @@ esci:
         ' is saved as "cat_1".
         For i As Integer = 1 To fcount
             Dim PictureBox2 As New PictureBox
-            gif.SelectActiveFrame(System.Drawing.Imaging.FrameDimension.Time, i - 1)
+            gif.SelectActiveFrame(GifFrameDimension, i - 1)
             'se trasparente lo colora col colore di sfondo della PictureBox1
             If SaveFileDialog1.FilterIndex < 3 Then 'per BMP e JPG
                 Dim b As New Bitmap(gif.Width, gif.Height)
@@ -441,7 +441,7 @@ esci:
                     PictureBox2.Image.Save(filename & "_" & i & ".wmf", Imaging.ImageFormat.Wmf)
             End Select
         Next
-        gif.SelectActiveFrame(System.Drawing.Imaging.FrameDimension.Time, CurrentIndex)
+        gif.SelectActiveFrame(GifFrameDimension, CurrentIndex)
 esci:
         'se in play rimette in play il file
         If wPlaying = True Then

@@ -135,5 +135,27 @@ Partial Public Class main_form
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
+    ''' <summary>
+    ''' The open image's frame dimension: Time for a GIF. libgdiplus gives a one-frame GIF only a
+    ''' Page dimension, and then that one is used.
+    ''' </summary>
+    Private Shared ReadOnly Property GifFrameDimension() As FrameDimension
+        Get
+            Return New FrameDimension(gif.FrameDimensionsList(0))
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Opens an address in the browser. Mono's shell execute gives up on an address even after it
+    ''' has found xdg-open, so there xdg-open is started by name.
+    ''' </summary>
+    Friend Shared Sub OpenAddress(ByVal address As String)
+        If Type.GetType("Mono.Runtime") Is Nothing Then
+            Process.Start(address)
+        Else
+            Process.Start("xdg-open", """" & address & """")
+        End If
+    End Sub
+
 End Class
 End Namespace

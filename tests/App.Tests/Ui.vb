@@ -10,6 +10,7 @@ Imports System.Collections.Concurrent
 Public Module Ui
     Private ReadOnly work As New BlockingCollection(Of Action)
     Private uiThread As Thread
+    Private stuck As Boolean
 
     Public Sub Run(ByVal body As Action)
         If Thread.CurrentThread Is uiThread Then
@@ -26,6 +27,7 @@ Public Module Ui
             uiThread.IsBackground = True
             uiThread.Start()
         End If
+        If stuck Then Throw New TimeoutException("An earlier test left the window thread in a dialog")
         Dim failure As Exception = Nothing
         Using done As New ManualResetEventSlim()
             work.Add(Sub()
@@ -36,7 +38,8 @@ Public Module Ui
                          End Try
                          done.Set()
                      End Sub)
-            If Not done.Wait(60000) Then Throw New TimeoutException("The window thread did not come back (a dialog left open?)")
+            stuck = Not done.Wait(60000)
+            If stuck Then Throw New TimeoutException("The window thread did not come back (a dialog left open?)")
         End Using
         If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
