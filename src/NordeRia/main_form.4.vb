@@ -324,12 +324,12 @@ Partial Public Class main_form
             Dim b As New Bitmap(gif.Width, gif.Height)
             Dim gr As Graphics = Graphics.FromImage(b)
             gr.Clear(PictureBox1.BackColor)
-            gr.DrawImage(gif.Clone, New Point(0, 0))
+            gr.DrawImage(New Bitmap(gif), New Point(0, 0))
             PictureBox2.Image = b.Clone
             gr.Dispose()
             b.Dispose()
         Else
-            PictureBox2.Image = gif.Clone
+            PictureBox2.Image = New Bitmap(gif)
         End If
         Select Case SaveFileDialog1.FilterIndex
             Case 1
@@ -408,12 +408,12 @@ esci:
                 Dim b As New Bitmap(gif.Width, gif.Height)
                 Dim gr As Graphics = Graphics.FromImage(b)
                 gr.Clear(PictureBox1.BackColor)
-                gr.DrawImage(gif.Clone, New Point(0, 0))
+                gr.DrawImage(New Bitmap(gif), New Point(0, 0))
                 PictureBox2.Image = b.Clone
                 gr.Dispose()
                 b.Dispose()
             Else
-                PictureBox2.Image = gif.Clone
+                PictureBox2.Image = New Bitmap(gif)
             End If
             Select Case SaveFileDialog1.FilterIndex
                 Case 1

@@ -126,26 +126,57 @@ Public Module Ui
         Next
     End Sub
 
+    ''' <summary>Answers the next file dialog with this path and the button with this text.</summary>
+    Public Sub AnswerFile(ByVal path As String, ByVal button As String)
+        WhenOpen(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Controls.OfType(Of Button)().Any(Function(b) b.Text = button),
+                 Sub(f)
+                     f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = path
+                     Press(f, button)
+                 End Sub)
+    End Sub
+
+    ''' <summary>A key press as the window gets it: menu shortcuts first, then KeyDown.</summary>
+    Public Sub Key(ByVal f As Form, ByVal keys As Keys)
+        Dim args As Object() = {New Message With {.HWnd = f.Handle, .Msg = &H100}, keys}
+        If Not CBool(Call_(f, "ProcessCmdKey", args)) Then Call_(f, "OnKeyDown", New KeyEventArgs(keys))
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Raises what Windows Forms raises for user input (OnMouseDown, OnDragDrop...).</summary>
+    Public Function Call_(ByVal target As Object, ByVal name As String, ByVal ParamArray args As Object()) As Object
+        Dim t As Type = target.GetType()
+        Do
+            Dim m = t.GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance Or Reflection.BindingFlags.DeclaredOnly)
+            If m IsNot Nothing Then Return m.Invoke(target, args)
+            t = t.BaseType
+        Loop
+    End Function
+
+    ''' <summary>A private field of the form, for what the window shows only by drawing.</summary>
+    Public Function Field(ByVal target As Object, ByVal name As String) As Object
+        Return target.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(target)
+    End Function
+
     ''' <summary>A GIF with the given frames, each a solid colour, with delays in 1/100 s.</summary>
-    Public Function MakeGif(ByVal path As String, ByVal frames As Integer, Optional ByVal delay As Integer = 5) As String
-        Dim data As New List(Of Byte)(New Byte() {&H47, &H49, &H46, &H38, &H39, &H61, 16, 0, 16, 0, &HF1, 0, 0,
+    Public Function MakeGif(ByVal path As String, ByVal frames As Integer, Optional ByVal delay As Integer = 5, Optional ByVal size As Byte = 16) As String
+        Dim data As New List(Of Byte)(New Byte() {&H47, &H49, &H46, &H38, &H39, &H61, size, 0, size, 0, &HF1, 0, 0,
                                                   255, 0, 0, 0, 0, 255, 0, 255, 0, 255, 255, 255,
                                                   &H21, &HFF, 11, &H4E, &H45, &H54, &H53, &H43, &H41, &H50, &H45, &H32, &H2E, &H30, 3, 1, 0, 0, 0})
         For i As Integer = 0 To frames - 1
-            data.AddRange(New Byte() {&H21, &HF9, 4, 0, CByte(delay), 0, 0, 0, &H2C, 0, 0, 0, 0, 16, 0, 16, 0, 0})
-            ' LZW data: minimum code size 2, then clear, 256 pixels of colour (i mod 4), end.
-            data.AddRange(Lzw(CByte(i Mod 4)))
+            data.AddRange(New Byte() {&H21, &HF9, 4, 0, CByte(delay), 0, 0, 0, &H2C, 0, 0, 0, 0, size, 0, size, 0, 0})
+            ' LZW data: minimum code size 2, then every pixel in colour (i mod 4).
+            data.AddRange(Lzw(CByte(i Mod 4), CInt(size) * size))
         Next
         data.Add(&H3B)
         File.WriteAllBytes(path, data.ToArray())
         Return path
     End Function
 
-    Private Function Lzw(ByVal colour As Byte) As Byte()
+    Private Function Lzw(ByVal colour As Byte, ByVal pixels As Integer) As Byte()
         ' Code size 3 bits throughout: clear (4), then one literal per pixel with a clear every
         ' few codes so the table never grows past 3-bit codes, then end (5).
         Dim codes As New List(Of Integer)
-        For p As Integer = 0 To 255
+        For p As Integer = 0 To pixels - 1
             If p Mod 2 = 0 Then codes.Add(4)
             codes.Add(colour)
         Next
