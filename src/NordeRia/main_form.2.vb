@@ -128,6 +128,9 @@ Partial Public Class main_form
         UseTaskToolBar = nSize.ToString
         GetPrivateProfileString("Settings", "Playlist_size", "160", nSize, nSize.Capacity, IniPath)
         Playlist_width = nSize.ToString
+        ' The playlist panel gets its kept width back, its right edge staying where it is.
+        Playlist_Panel.Left = Playlist_Panel.Right - Playlist_width
+        Playlist_Panel.Width = Playlist_width
         GetPrivateProfileString("Settings", "Resize", "0", nSize, nSize.Capacity, IniPath)
         WResize = nSize.ToString
         GetPrivateProfileString("Settings", "Loop", "True", nSize, nSize.Capacity, IniPath)

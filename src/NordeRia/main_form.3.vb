@@ -641,8 +641,8 @@ Partial Public Class main_form
             While Not File.Exists(FileToBeOpened)
                 n += 1
                 If index + n > Playlist_Names.Items.Count - 1 Then
-                    FileToBeOpened = Playlist_Paths(n - 1).ToString
-                    NewIndex = n - 1
+                    FileToBeOpened = Playlist_Paths(index + n - Playlist_Names.Items.Count).ToString
+                    NewIndex = index + n - Playlist_Names.Items.Count
                 Else
                     FileToBeOpened = Playlist_Paths(index + n).ToString
                     NewIndex = index + n
