@@ -69,6 +69,8 @@ Public Class settings
         main_form.OSD = CheckBox7.Checked
         main_form.Slideshow_fullscreen = CheckBox8.Checked
         main_form.Slideshow_repeat = NumericUpDown2.Value
+        ' OK keeps the language chosen, so no closing event that follows can undo it.
+        TempLanguage = LanguageManager.Language
 
 
         ' Jump list and thumbnail buttons are only touched from version 61 up. Below that,
@@ -130,7 +132,7 @@ Public Class settings
         End If
 
         ' From here on, errors are ignored. If the Run key cannot be opened, UsePreload still
-        ' follows CheckBox6 and the dialog is still disposed.
+        ' follows CheckBox6 and the dialog still closes.
         On Error Resume Next
 
         If CheckBox6.Checked Then
@@ -143,7 +145,7 @@ Public Class settings
             My.Computer.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue("7GIF", False)
             main_form.UsePreload = False
         End If
-        Me.Dispose()
+        Me.Close()
         
     End Sub
 
@@ -151,7 +153,7 @@ Public Class settings
         If Not (TempLanguage = LanguageManager.Language) Then
             LanguageManager.Language = TempLanguage
         End If
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub settings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -224,11 +226,9 @@ Public Class settings
 
                 ComboBox1.Items.Add(sb.ToString)
 
-                ' Strips the folder prefix and the extension. DirectoryPath.Length + 11 covers the
-                ' folder plus "\languages\", and the last 4 characters are ".lng". For example,
-                ' with folder "C:\App" (6 characters), "C:\App\languages\it.lng" (23 characters)
-                ' loses 17 characters and then 4, leaving "it".
-                LangFileShortName = LangFileName.Remove(0, My.Application.Info.DirectoryPath.Length + 11).Remove(LangFileName.Length - (My.Application.Info.DirectoryPath.Length + 11) - 4, 4)
+                ' The file name without folder and extension: "C:\App\languages\it.lng" gives "it",
+                ' however the system joined the folder and the name.
+                LangFileShortName = IO.Path.GetFileNameWithoutExtension(LangFileName)
                 ' LangFilesList grows by one for each file, just as ComboBox1 gains one item, even
                 ' when the name read is empty. Index 0 is the built-in "en" in both, so a combo
                 ' index is always a valid LangFilesList index.

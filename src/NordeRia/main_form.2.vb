@@ -635,16 +635,16 @@ Partial Public Class main_form
                                  ByVal message As String, _
                                  ByVal buttons As System.Windows.Forms.MessageBoxButtons, _
                                  ByVal icon As System.Windows.Forms.MessageBoxIcon) As Windows.Forms.DialogResult
-        If Me.InvokeRequired Then
-            Return CType(Me.Invoke(New ShowMessageInvoker(AddressOf ShowMessage), owner, message, buttons, icon), DialogResult)
+        If LabelUpdates.InvokeRequired Then
+            Return CType(LabelUpdates.Invoke(New ShowMessageInvoker(AddressOf ShowMessage), owner, message, buttons, icon), DialogResult)
         Else
             Return MessageBox.Show(owner, message, My.Application.Info.Title, buttons, icon)
         End If
     End Function
 
     Private Sub ThreadEnded()
-        If Me.InvokeRequired Then
-            Me.Invoke(New MethodInvoker(AddressOf ThreadEnded))
+        If LabelUpdates.InvokeRequired Then
+            LabelUpdates.Invoke(New MethodInvoker(AddressOf ThreadEnded))
         Else
             LabelUpdates.Visible = False
         End If

@@ -629,6 +629,8 @@ esci:
             ' when the user actually changed it.
             Dim OldLanguage As String = LanguageManager.Language
             My.Forms.settings.ShowDialog(My.Forms.main_form)
+            ' Disposed once the dialog has returned, so every opening starts afresh.
+            My.Forms.settings.Dispose()
             Application.DoEvents()
             ' The glass state is applied again after settings, because UseAERO may have changed
             ' while the dialog was open.

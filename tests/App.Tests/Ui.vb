@@ -90,13 +90,20 @@ Public Module Ui
     End Sub
 
     ''' <summary>Acts on the next window that opens and matches, as a user would on a dialog.</summary>
+    ''' <remarks>The timer goes on ticking a while after, since a modal loop notices its closed
+    ''' dialog only on its next message.</remarks>
     Public Sub WhenOpen(ByVal matches As Func(Of Form, Boolean), ByVal act As Action(Of Form))
         Dim t As New Windows.Forms.Timer With {.Interval = 50}
+        Dim ticksLeft As Integer = -1
         AddHandler t.Tick, Sub()
+                               If ticksLeft >= 0 Then
+                                   ticksLeft -= 1
+                                   If ticksLeft < 0 Then t.Dispose()
+                                   Return
+                               End If
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                                    If f.Visible AndAlso matches(f) Then
-                                       t.Stop()
-                                       t.Dispose()
+                                       ticksLeft = 10
                                        act(f)
                                        Exit For
                                    End If
@@ -114,6 +121,29 @@ Public Module Ui
                      Press(f, button)
                  End Sub)
         Return Function() said
+    End Function
+
+    ''' <summary>For the next few seconds, answers every message box with Yes or OK; returns their texts.</summary>
+    Public Function AnswerAll(Optional ByVal ms As Integer = 5000) As List(Of String)
+        Dim said As New List(Of String)
+        Dim clock = Diagnostics.Stopwatch.StartNew()
+        Dim t As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               If clock.ElapsedMilliseconds > ms Then
+                                   t.Stop()
+                                   t.Dispose()
+                                   Return
+                               End If
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
+                                       said.Add(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                       Dim buttons = f.Controls.OfType(Of Button)().Select(Function(b) b.Text.Replace("&", "")).ToList()
+                                       Press(f, If(buttons.Contains("Yes"), "Yes", "OK"))
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Return said
     End Function
 
     Public Sub Press(ByVal parent As Control, ByVal text As String)
