@@ -103,6 +103,7 @@ End Class
 Public Class ThumbnailButtonTests
     <Fact>
     Public Sub ThumbnailButtonsPlayPauseAndChangeFile()
+        If Not Ui.HasTaskbar() Then Return
         Dim dir = Path.Combine(Path.GetTempPath(), "7gif-thumbs")
         If Directory.Exists(dir) Then Directory.Delete(dir, True)
         Directory.CreateDirectory(dir)

@@ -43,11 +43,14 @@ Public Class SettingsTests
             End Sub)
             Assert.False(main_form.LoopAnim)
             Assert.False(main_form.OSD)
-            Assert.Equal({150, 3, 1, 2}, {main_form.NewZoom, main_form.Slideshow_repeat, main_form.WResize, main_form.UseJumpList})
-            Assert.Equal({"-update", "-options", "-about"}, main_form.jumpList.ShownTasks.Cast(Of JumpListLink)().Select(Function(t) t.Arguments).ToArray())
+            Assert.Equal({150, 3, 1}, {main_form.NewZoom, main_form.Slideshow_repeat, main_form.WResize})
+            If Ui.HasTaskbar() Then
+                Assert.Equal(2, main_form.UseJumpList)
+                Assert.Equal({"-update", "-options", "-about"}, main_form.jumpList.ShownTasks.Cast(Of JumpListLink)().Select(Function(t) t.Arguments).ToArray())
+            End If
             Ui.CloseForm(f)
         End Sub)
-        Assert.Equal({"False", "False", "150", "3", "1", "2"}, {"Loop", "OSD", "Zoom", "Ss_ra", "Resize", "UseJumpList"}.Select(Function(k) StartTests.ReadIni("Settings", k)).ToArray())
+        Assert.Equal({"False", "False", "150", "3", "1"}, {"Loop", "OSD", "Zoom", "Ss_ra", "Resize"}.Select(Function(k) StartTests.ReadIni("Settings", k)).ToArray())
         File.Delete(main_form.SettingsPath().Replace("\", "/"))
     End Sub
 
@@ -71,7 +74,7 @@ Public Class SettingsTests
                 End Sub)
                 Assert.Equal("xx", LanguageManager.Language)
                 Assert.Equal("Testish open", f.ToolStripButtonOpen.Text)
-                Assert.Equal("Testish next", main_form.thumbButtonNext.Tooltip)
+                If Ui.HasTaskbar() Then Assert.Equal("Testish next", main_form.thumbButtonNext.Tooltip)
                 Assert.Equal("No GIF" & Environment.NewLine & "here", f.LabelMain.Text)
                 LanguageManager.Language = "en"
             End Sub)
@@ -105,6 +108,7 @@ Public Class SettingsTests
         Try
             Ui.WithForm(Sub(f)
                 InSettings(f, Sub(d)
+                    Dim jumpListBox = Ui.HasTaskbar()
                     Assert.False(d.ComboBox2.Enabled)
                     d.TabControl1.SelectedTab = d.TabPage2
                     Ui.AnswerAll()
@@ -112,7 +116,7 @@ Public Class SettingsTests
                     Assert.Equal("7GIF", Registry.GetValue("HKEY_CURRENT_USER\Software\Classes\.gif", "", Nothing))
                     Assert.Equal("OtherViewer", Registry.GetValue("HKEY_CURRENT_USER\Software\Classes\.gif", "PreviousAssociation", Nothing))
                     Assert.Contains("App.exe", CStr(Registry.GetValue("HKEY_CURRENT_USER\Software\Classes\7GIF\shell\open\command", "", Nothing)))
-                    Assert.True(d.ComboBox2.Enabled)
+                    Assert.Equal(jumpListBox, d.ComboBox2.Enabled)
                     Assert.True(d.ButtonResetPrev.Enabled)
                     d.ButtonResetPrev.PerformClick()
                     Assert.Equal("OtherViewer", Registry.GetValue("HKEY_CURRENT_USER\Software\Classes\.gif", "", Nothing))
@@ -150,6 +154,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub ThumbnailButtonsFollowTheToolbarAndOpenedFilesBecomeRecent()
+        If Not Ui.HasTaskbar() Then Return
         Dim dir = Path.Combine(Path.GetTempPath(), "7gif-taskbar")
         Directory.CreateDirectory(dir)
         Dim a = Ui.MakeGif(Path.Combine(dir, "a.gif"), 2)

@@ -59,6 +59,15 @@ Public Module Ui
         WaitFor(Function() False, ms)
     End Sub
 
+    ''' <summary>
+    ''' Whether the program sets up the Windows 7 taskbar here: it joins the system's major and
+    ''' minor version and wants 61 or more (Mono reports the kernel's version).
+    ''' </summary>
+    Public Function HasTaskbar() As Boolean
+        Dim v = Environment.OSVersion.Version
+        Return CInt(Left(CStr(v.Major) & CStr(v.Minor), 2)) >= 61
+    End Function
+
     ''' <summary>The program's main window, created and shown as My.Application does.</summary>
     Public Function StartForm(Optional ByVal fileOpen As String = "", Optional ByVal runCommand As String = "") As main_form
         main_form.FileOpen = fileOpen
