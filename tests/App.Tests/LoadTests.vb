@@ -104,14 +104,9 @@ Public Class ThumbnailButtonTests
     <Fact>
     Public Sub ThumbnailButtonsPlayPauseAndChangeFile()
         If Not Ui.HasTaskbar() Then Return
-        Dim dir = Path.Combine(Path.GetTempPath(), "7gif-thumbs")
-        If Directory.Exists(dir) Then Directory.Delete(dir, True)
-        Directory.CreateDirectory(dir)
-        Dim first = Ui.MakeGif(Path.Combine(dir, "a.gif"), 3)
-        Dim second = Ui.MakeGif(Path.Combine(dir, "b.gif"), 2)
-        Dim ini = main_form.SettingsPath().Replace("\", "/")
-        File.WriteAllText(ini, "[Settings]" & vbCrLf & "AddToPlaylist=True" & vbCrLf & "Language=en" & vbCrLf)
-        Ui.WithForm(Sub(f)
+        Dim gifs = Ui.GifFolder("7gif-thumbs", "a.gif", "b.gif")
+        Dim first = gifs(0), second = gifs(1)
+        Ui.WithSettings("AddToPlaylist=True;Language=en", Sub(f)
             main_form.thumbButtonPlayPause.PerformClick()
             Assert.Equal("Play", f.ToolStripButtonPlayPause.Text)
             Dim paused = main_form.findex
@@ -125,6 +120,5 @@ Public Class ThumbnailButtonTests
             main_form.thumbButtonPrev.PerformClick()
             Assert.Equal(first, main_form.FileOpen)
         End Sub, first)
-        File.Delete(ini)
     End Sub
 End Class

@@ -36,23 +36,13 @@ Public Class OutsideTests
 End Class
 
 Public Class DeleteAndPrintTests
-    Private Shared Function Folder(ByVal name As String) As String
-        Dim dir = Path.Combine(Path.GetTempPath(), name)
-        If Directory.Exists(dir) Then Directory.Delete(dir, True)
-        Directory.CreateDirectory(dir)
-        Return dir
-    End Function
-
     <Fact>
     Public Sub DeletingTheOpenFileRecyclesItAndOpensTheNextEntry()
-        Dim dir = Folder("7gif-delete")
-        Dim trash = Folder("7gif-trash")
+        Dim gifs = Ui.GifFolder("7gif-delete", "a.gif", "b.gif")
+        Dim first = gifs(0), second = gifs(1)
+        Dim trash = Path.GetDirectoryName(Ui.GifFolder("7gif-trash", "x.gif")(0))
         Environment.SetEnvironmentVariable("XDG_DATA_HOME", trash)
-        Dim first = Ui.MakeGif(Path.Combine(dir, "a.gif"), 2)
-        Dim second = Ui.MakeGif(Path.Combine(dir, "b.gif"), 2)
-        Dim ini = main_form.SettingsPath().Replace("\", "/")
-        File.WriteAllText(ini, "[Settings]" & vbCrLf & "AddToPlaylist=True" & vbCrLf)
-        Ui.WithForm(Sub(f)
+        Ui.WithSettings("AddToPlaylist=True", Sub(f)
             Ui.AnswerMessage("No")
             f.ToolStripMenuItemDelete.PerformClick()
             Assert.True(File.Exists(first))
@@ -66,7 +56,6 @@ Public Class DeleteAndPrintTests
             Assert.Equal({"b"}, f.Playlist_Names.Items.Cast(Of String)().ToArray())
             Assert.Equal(second, main_form.FileOpen)
         End Sub, first)
-        File.Delete(ini)
     End Sub
 
     Private Class PagePrintController
@@ -80,7 +69,7 @@ Public Class DeleteAndPrintTests
 
     <Fact>
     Public Sub PrintingDrawsTheCurrentFrameAtItsSize()
-        Dim gif = Ui.MakeGif(Path.Combine(Folder("7gif-print"), "p.gif"), 1)
+        Dim gif = OpenTests.Gif("print.gif", 1)
         Dim printer As New PagePrintController()
         Ui.WithForm(Sub(f)
             f.PrintDocument1.PrintController = printer

@@ -1,28 +1,4 @@
 Public Class PlaylistTests
-    ''' <summary>A fresh folder of GIFs whose names, sizes and dates sort in three different orders.</summary>
-    Private Shared Function Folder(ByVal name As String, ByVal ParamArray gifs As String()) As String()
-        Dim dir = Path.Combine(Path.GetTempPath(), name)
-        If Directory.Exists(dir) Then Directory.Delete(dir, True)
-        Directory.CreateDirectory(dir)
-        Dim paths As New List(Of String)
-        For i As Integer = 0 To gifs.Length - 1
-            Dim p = Ui.MakeGif(Path.Combine(dir, gifs(i)), 2, 5, CByte(40 * (((i + 2) Mod gifs.Length) + 1)))
-            File.SetLastWriteTime(p, New DateTime(2020, 1, 1).AddDays(gifs.Length - i))
-            paths.Add(p)
-        Next
-        Return paths.ToArray()
-    End Function
-
-    Private Shared Sub WithSettings(ByVal settings As String, ByVal body As Action(Of main_form), Optional ByVal fileOpen As String = "")
-        Dim ini = main_form.SettingsPath().Replace("\", "/")
-        File.WriteAllText(ini, "[Settings]" & vbCrLf & settings.Replace(";", vbCrLf) & vbCrLf)
-        Try
-            Ui.WithForm(body, fileOpen)
-        Finally
-            File.Delete(ini)
-        End Try
-    End Sub
-
     Private Shared Function Names(ByVal f As main_form) As String()
         Return f.Playlist_Names.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToArray()
     End Function
@@ -44,7 +20,7 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub PanelShowsAndHidesAndKeepsTheWidthItIsDraggedTo()
-        WithSettings("Playlist_size=200", Sub(f)
+        Ui.WithSettings("Playlist_size=200", Sub(f)
             Assert.Equal(200, f.Playlist_Panel.Width)
             f.ToolStripButtonPlaylist.PerformClick()
             Assert.True(f.Playlist_Panel.Visible)
@@ -63,12 +39,12 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub OpeningFillsThePlaylistWithTheFileOrItsFolder()
-        Dim gifs = Folder("7gif-fill", "a.gif", "b.gif", "c.gif")
-        WithSettings("AddToPlaylist=False", Sub(f)
+        Dim gifs = Ui.GifFolder("7gif-fill", "a.gif", "b.gif", "c.gif")
+        Ui.WithSettings("AddToPlaylist=False", Sub(f)
             Assert.Equal({"b"}, Names(f))
             AssertInStep(f)
         End Sub, gifs(1))
-        WithSettings("AddToPlaylist=True", Sub(f)
+        Ui.WithSettings("AddToPlaylist=True", Sub(f)
             Assert.Equal({"a", "b", "c"}, Names(f).OrderBy(Function(n) n).ToArray())
             AssertInStep(f)
         End Sub, gifs(1))
@@ -76,8 +52,8 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub AddRemoveAndMoveKeepTheListsInStep()
-        Dim gifs = Folder("7gif-edit", "a.gif", "b.gif", "c.gif")
-        WithSettings("AddToPlaylist=False", Sub(f)
+        Dim gifs = Ui.GifFolder("7gif-edit", "a.gif", "b.gif", "c.gif")
+        Ui.WithSettings("AddToPlaylist=False", Sub(f)
             Ui.AnswerFile("""" & gifs(1) & """ """ & gifs(2) & """", "Open")
             f.ToolStripButtonAdd.PerformClick()
             Assert.Equal({"a", "b", "c"}, Names(f))
@@ -97,8 +73,8 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub SortingByNameSizeDateRandomAndInvertKeepsTheListsInStep()
-        Dim gifs = Folder("7gif-sort", "d.gif", "b.gif", "a.gif", "c.gif")
-        WithSettings("AddToPlaylist=True", Sub(f)
+        Dim gifs = Ui.GifFolder("7gif-sort", "d.gif", "b.gif", "a.gif", "c.gif")
+        Ui.WithSettings("AddToPlaylist=True", Sub(f)
             f.AlphanumericToolStripMenuItem.PerformClick()
             Assert.Equal({"a", "b", "c", "d"}, Names(f))
             AssertInStep(f)
@@ -119,10 +95,10 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub DoubleClickOpensAnEntryAndDropsAddGifsOfFilesAndFolders()
-        Dim gifs = Folder("7gif-drop", "a.gif", "b.gif")
-        Dim more = Folder("7gif-drop-folder", "c.gif", "d.gif")
+        Dim gifs = Ui.GifFolder("7gif-drop", "a.gif", "b.gif")
+        Dim more = Ui.GifFolder("7gif-drop-folder", "c.gif", "d.gif")
         File.WriteAllText(Path.ChangeExtension(gifs(1), ".txt"), "x")
-        WithSettings("AddToPlaylist=False", Sub(f)
+        Ui.WithSettings("AddToPlaylist=False", Sub(f)
             Dim data As New DataObject(DataFormats.FileDrop, New String() {gifs(1), Path.GetDirectoryName(more(0)), Path.ChangeExtension(gifs(1), ".txt")})
             Ui.Call_(f.Playlist_Names, "OnDragDrop", New DragEventArgs(data, 0, 0, 0, DragDropEffects.All, DragDropEffects.None))
             Assert.Equal({"a", "b", "c", "d"}, Names(f).Take(2).Concat(Names(f).Skip(2).OrderBy(Function(n) n)).ToArray())
@@ -135,8 +111,8 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub NextAndPreviousFileWrapAndSkipMissingFiles()
-        Dim gifs = Folder("7gif-next", "a.gif", "b.gif", "c.gif")
-        WithSettings("AddToPlaylist=True", Sub(f)
+        Dim gifs = Ui.GifFolder("7gif-next", "a.gif", "b.gif", "c.gif")
+        Ui.WithSettings("AddToPlaylist=True", Sub(f)
             f.AlphanumericToolStripMenuItem.PerformClick()
             File.Delete(gifs(2))
             f.ToolStripButtonNext_file.PerformClick()
@@ -153,8 +129,8 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub SlideshowMovesOnAfterTheSetPassesInFullScreenAndStopsWhenTheFileCloses()
-        Dim gifs = Folder("7gif-slides", "a.gif", "b.gif")
-        WithSettings("AddToPlaylist=True;Ss_ra=2;Ss_fs=True", Sub(f)
+        Dim gifs = Ui.GifFolder("7gif-slides", "a.gif", "b.gif")
+        Ui.WithSettings("AddToPlaylist=True;Ss_ra=2;Ss_fs=True", Sub(f)
             f.AlphanumericToolStripMenuItem.PerformClick()
             Ui.Key(f, Keys.Control Or Keys.Space)
             Assert.True(CBool(Ui.Field(f, "Slideshow")))

@@ -155,19 +155,13 @@ Public Class SettingsTests
     <Fact>
     Public Sub ThumbnailButtonsFollowTheToolbarAndOpenedFilesBecomeRecent()
         If Not Ui.HasTaskbar() Then Return
-        Dim dir = Path.Combine(Path.GetTempPath(), "7gif-taskbar")
-        Directory.CreateDirectory(dir)
-        Dim a = Ui.MakeGif(Path.Combine(dir, "a.gif"), 2)
-        Ui.MakeGif(Path.Combine(dir, "b.gif"), 2)
-        Dim ini = main_form.SettingsPath().Replace("\", "/")
-        File.WriteAllText(ini, "[Settings]" & vbCrLf & "AddToPlaylist=True" & vbCrLf)
-        Ui.WithForm(Sub(f)
+        Dim a = Ui.GifFolder("7gif-taskbar", "a.gif", "b.gif")(0)
+        Ui.WithSettings("AddToPlaylist=True", Sub(f)
             Assert.Contains(a, JumpList.RecentItems)
             Assert.True(main_form.thumbButtonPlayPause.Enabled And main_form.thumbButtonNext.Enabled And main_form.thumbButtonPrev.Enabled)
             f.CloseToolStripMenuItem.PerformClick()
             Assert.False(main_form.thumbButtonPlayPause.Enabled Or main_form.thumbButtonNext.Enabled Or main_form.thumbButtonPrev.Enabled)
             Assert.Equal(f.ToolStripButtonPlayPause.Enabled, main_form.thumbButtonPlayPause.Enabled)
         End Sub, a)
-        File.Delete(ini)
     End Sub
 End Class

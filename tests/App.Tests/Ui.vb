@@ -196,6 +196,30 @@ Public Module Ui
         Return target.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(target)
     End Function
 
+    ''' <summary>A fresh folder of GIFs whose names, sizes and dates sort in three different orders.</summary>
+    Public Function GifFolder(ByVal name As String, ByVal ParamArray gifs As String()) As String()
+        Dim dir = Path.Combine(Path.GetTempPath(), name)
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Dim paths As New List(Of String)
+        For i As Integer = 0 To gifs.Length - 1
+            Dim p = MakeGif(Path.Combine(dir, gifs(i)), 2, 5, CByte(40 * (((i + 2) Mod gifs.Length) + 1)))
+            File.SetLastWriteTime(p, New DateTime(2020, 1, 1).AddDays(gifs.Length - i))
+            paths.Add(p)
+        Next
+        Return paths.ToArray()
+    End Function
+
+    Public Sub WithSettings(ByVal settings As String, ByVal body As Action(Of main_form), Optional ByVal fileOpen As String = "")
+        Dim ini = main_form.SettingsPath().Replace("\", "/")
+        File.WriteAllText(ini, "[Settings]" & vbCrLf & settings.Replace(";", vbCrLf) & vbCrLf)
+        Try
+            WithForm(body, fileOpen)
+        Finally
+            File.Delete(ini)
+        End Try
+    End Sub
+
     ''' <summary>A GIF with the given frames, each a solid colour, with delays in 1/100 s.</summary>
     Public Function MakeGif(ByVal path As String, ByVal frames As Integer, Optional ByVal delay As Integer = 5, Optional ByVal size As Byte = 16) As String
         Dim data As New List(Of Byte)(New Byte() {&H47, &H49, &H46, &H38, &H39, &H61, size, 0, size, 0, &HF1, 0, 0,

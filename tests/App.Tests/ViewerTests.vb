@@ -139,16 +139,13 @@ Public Class AnimationTests
 
     <Fact>
     Public Sub PlaybackLoopsOrStopsAtTheEndAsTheLoopSettingSays()
-        Dim ini = main_form.SettingsPath().Replace("\", "/")
         For Each loops In {True, False}
-            File.WriteAllText(ini, "[Settings]" & vbCrLf & "Loop=" & loops & vbCrLf)
-            Ui.WithForm(Sub(f)
+            Ui.WithSettings("Loop=" & loops, Sub(f)
                 Ui.Pump(1000)
                 Assert.Equal(loops, OpenTests.Playing(f))
                 If Not loops Then Assert.Equal(0, main_form.findex)
             End Sub, OpenTests.Gif("loop.gif", 3))
         Next
-        File.Delete(ini)
     End Sub
 End Class
 
