@@ -96,7 +96,7 @@ Public NotInheritable Class About
         ' Only Italian has its own pages. English, French and Spanish all open the English pages.
         ' The link handlers below follow the same rule.
         If LanguageManager.Language = "it" Then
-            ' Starting a process with a URL passes it to the shell, which opens the default
+            ' OpenAddress hands the address to the shell, which opens the default
             ' browser.
             main_form.OpenAddress("http://it.brightway-studio.example/")
         Else
