@@ -28,7 +28,7 @@ Public Class OutsideTests
     Public Sub UpdateCheckGivesEachOutcome()
         Dim log = Environment.GetEnvironmentVariable("XDG_OPEN_LOG")
         File.Delete(log)
-        Assert.StartsWith("No new updates found", CheckForUpdates(My.MyProject.Application.Info.Version.ToString(), "OK"))
+        Assert.StartsWith("No new updates found", CheckForUpdates(GetType(main_form).Assembly.GetName().Version.ToString(), "OK"))
         Assert.StartsWith("A new update is available", CheckForUpdates("99.0.0.0", "Yes"))
         Assert.Equal({"http://www.updates.example/downloads/7gif-99.0.0.0.zip"}, File.ReadAllLines(log))
         Assert.StartsWith("There was an error while searching for updates", CheckForUpdates(Nothing, "OK"))

@@ -147,7 +147,7 @@ Public Class SettingsTests
                         End Sub)
             Ui.Key(f, Keys.Control Or Keys.D7)
         End Sub)
-        Assert.Equal({"7GIF", "Version 1.3.0.0", My.MyProject.Application.Info.Copyright, "Architecture: 64bit (x64)"}, labels)
+        Assert.Equal({"7GIF", "Version 1.3.0.0", "Copyright © 7GIF", "Architecture: 64bit (x64)"}, labels)
         Assert.True(Ui.WaitFor(Function() File.Exists(log) AndAlso File.ReadAllLines(log).Length = 5))
         Assert.Contains("http://www.brightway-studio.example/", File.ReadAllLines(log))
     End Sub
