@@ -10,6 +10,8 @@ Imports System.Collections.Concurrent
 Public Module Ui
     Private ReadOnly work As New BlockingCollection(Of Action)
     Private uiThread As Thread
+    ''' <summary>Dialog answerers still waiting; a test's answerers end with its window.</summary>
+    Private ReadOnly answerers As New List(Of Windows.Forms.Timer)
     Private stuck As Boolean
 
     Public Sub Run(ByVal body As Action)
@@ -93,6 +95,10 @@ Public Module Ui
     Public Sub CloseForm(ByVal f As main_form)
         If Not f.IsDisposed Then f.Close()
         Pump(50)
+        For Each t In answerers
+            t.Dispose()
+        Next
+        answerers.Clear()
         main_form.gif = Nothing
         main_form.FileOpen = ""
         main_form.RunCommand = ""
@@ -103,6 +109,7 @@ Public Module Ui
     ''' dialog only on its next message.</remarks>
     Public Sub WhenOpen(ByVal matches As Func(Of Form, Boolean), ByVal act As Action(Of Form))
         Dim t As New Windows.Forms.Timer With {.Interval = 50}
+        answerers.Add(t)
         Dim ticksLeft As Integer = -1
         AddHandler t.Tick, Sub()
                                If ticksLeft >= 0 Then
@@ -137,6 +144,7 @@ Public Module Ui
         Dim said As New List(Of String)
         Dim clock = Diagnostics.Stopwatch.StartNew()
         Dim t As New Windows.Forms.Timer With {.Interval = 50}
+        answerers.Add(t)
         AddHandler t.Tick, Sub()
                                If clock.ElapsedMilliseconds > ms Then
                                    t.Stop()

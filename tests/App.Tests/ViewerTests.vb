@@ -330,7 +330,7 @@ Public Class FileTests
         Dim gif = OpenTests.Gif("props.gif", 3)
         Ui.WithForm(Sub(f)
             Dim said = Ui.AnswerMessage("OK")
-            f.ProprietàFileGIFToolStripMenuItem.PerformClick()
+            Ui.Key(f, Keys.Control Or Keys.I)
             Assert.Contains("Path: " & gif, said())
             Assert.Contains("File type: animated GIF file", said())
             Assert.Contains("Resolution: 16x16 pixels", said())
