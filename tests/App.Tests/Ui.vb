@@ -133,7 +133,7 @@ Public Module Ui
         Dim said As String = Nothing
         WhenOpen(Function(f) f.GetType().Name = "MessageBoxForm",
                  Sub(f)
-                     said = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+                     said = CStr(Field(f, "msgbox_text"))
                      Press(f, button)
                  End Sub)
         Return Function() said
@@ -153,7 +153,7 @@ Public Module Ui
                                End If
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                                    If f.Visible AndAlso f.GetType().Name = "MessageBoxForm" Then
-                                       said.Add(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                                       said.Add(CStr(Field(f, "msgbox_text")))
                                        Dim buttons = f.Controls.OfType(Of Button)().Select(Function(b) b.Text.Replace("&", "")).ToList()
                                        Press(f, If(buttons.Contains("Yes"), "Yes", "OK"))
                                    End If
