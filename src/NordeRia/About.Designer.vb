@@ -168,6 +168,7 @@ Partial Class About
         '
         'LinkLabel5
         '
+        Me.LinkLabel5.AutoSize = True
         Me.LinkLabel5.BackColor = System.Drawing.Color.Transparent
         Me.LinkLabel5.Location = New System.Drawing.Point(6, 160)
         Me.LinkLabel5.Name = "LinkLabel5"
@@ -177,6 +178,7 @@ Partial Class About
         '
         'LinkLabel4
         '
+        Me.LinkLabel4.AutoSize = True
         Me.LinkLabel4.BackColor = System.Drawing.Color.Transparent
         Me.LinkLabel4.Location = New System.Drawing.Point(6, 134)
         Me.LinkLabel4.Name = "LinkLabel4"
@@ -186,6 +188,7 @@ Partial Class About
         '
         'LinkLabel3
         '
+        Me.LinkLabel3.AutoSize = True
         Me.LinkLabel3.BackColor = System.Drawing.Color.Transparent
         Me.LinkLabel3.Location = New System.Drawing.Point(6, 101)
         Me.LinkLabel3.Name = "LinkLabel3"
@@ -195,6 +198,7 @@ Partial Class About
         '
         'LinkLabel2
         '
+        Me.LinkLabel2.AutoSize = True
         Me.LinkLabel2.BackColor = System.Drawing.Color.Transparent
         Me.LinkLabel2.Location = New System.Drawing.Point(6, 68)
         Me.LinkLabel2.Name = "LinkLabel2"
@@ -204,6 +208,7 @@ Partial Class About
         '
         'LinkLabel1
         '
+        Me.LinkLabel1.AutoSize = True
         Me.LinkLabel1.BackColor = System.Drawing.Color.Transparent
         Me.LinkLabel1.Location = New System.Drawing.Point(6, 42)
         Me.LinkLabel1.Name = "LinkLabel1"

@@ -296,6 +296,7 @@ Partial Class settings
         Me.NumericUpDown2.Name = "NumericUpDown2"
         Me.NumericUpDown2.Size = New System.Drawing.Size(53, 20)
         Me.NumericUpDown2.TabIndex = 23
+        Me.NumericUpDown2.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.NumericUpDown2.UpDownAlign = System.Windows.Forms.LeftRightAlignment.Left
         Me.NumericUpDown2.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
@@ -384,6 +385,7 @@ Partial Class settings
         Me.NumericUpDown1.Name = "NumericUpDown1"
         Me.NumericUpDown1.Size = New System.Drawing.Size(69, 20)
         Me.NumericUpDown1.TabIndex = 18
+        Me.NumericUpDown1.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.NumericUpDown1.UpDownAlign = System.Windows.Forms.LeftRightAlignment.Left
         Me.NumericUpDown1.Value = New Decimal(New Integer() {100, 0, 0, 0})
         '

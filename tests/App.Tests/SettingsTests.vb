@@ -140,7 +140,13 @@ Public Class SettingsTests
                         Sub(d)
                             Dim a = DirectCast(d, About)
                             labels = {a.LabelProductName.Text, a.LabelVersion.Text, a.LabelCopyright.Text, a.LabelArchitecture.Text}
+                            a.TabControl1.SelectedTab = a.TabPage2
                             For Each link In {a.LinkLabel1, a.LinkLabel2, a.LinkLabel3, a.LinkLabel4, a.LinkLabel5}
+                                ' Drawn in full: link-blue ink in the label's first and last quarter.
+                                Dim bmp As New Bitmap(link.Width, link.Height)
+                                link.DrawToBitmap(bmp, New Rectangle(Point.Empty, link.Size))
+                                Dim inked = Function(x0 As Integer) Enumerable.Range(x0, link.Width \ 4).Any(Function(x) Enumerable.Range(0, link.Height).Any(Function(y) bmp.GetPixel(x, y).B > bmp.GetPixel(x, y).R + 100))
+                                Assert.True(inked(0) AndAlso inked(link.Width - link.Width \ 4), link.Name)
                                 Ui.Call_(link, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(link.Links(0)))
                             Next
                             Ui.Press(a, "Close")
