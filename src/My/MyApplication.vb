@@ -24,7 +24,7 @@ Partial Class MyApplication
             End If
             Dim file_string As String
             If buf.ToString.StartsWith(Chr(34)) Then
-                file_string = buf.Remove(1, (buf.Length - 2)).ToString
+                file_string = buf.ToString(1, buf.Length - 2)
             Else
                 file_string = buf.ToString
             End If

@@ -308,10 +308,10 @@ Private Sub ButtonAssociate_Click(ByVal sender As System.Object, ByVal e As Syst
         End If
 
         If WindowsVersion >= 62 Then
-            My.Computer.Registry.CurrentUser.CreateSubKey("Software\Classes\7GIF", RegistryKeyPermissionCheck.ReadWriteSubTree).SetValue("EditFlags", "200000", RegistryValueKind.DWord)
+            My.Computer.Registry.CurrentUser.CreateSubKey("Software\Classes\7GIF", RegistryKeyPermissionCheck.ReadWriteSubTree).SetValue("EditFlags", &H200000, RegistryValueKind.DWord)
         End If
     Else
-        My.Computer.Registry.CurrentUser.CreateSubKey("Software\Classes\7GIF", RegistryKeyPermissionCheck.ReadWriteSubTree).SetValue("EditFlags", "10000", RegistryValueKind.DWord)
+        My.Computer.Registry.CurrentUser.CreateSubKey("Software\Classes\7GIF", RegistryKeyPermissionCheck.ReadWriteSubTree).SetValue("EditFlags", &H10000, RegistryValueKind.DWord)
         My.Computer.Registry.CurrentUser.CreateSubKey("Software\Classes\7GIF", RegistryKeyPermissionCheck.ReadWriteSubTree).SetValue("ImageOptionFlags", "3", RegistryValueKind.DWord)
         My.Computer.Registry.CurrentUser.CreateSubKey("Software\Classes\7GIF", RegistryKeyPermissionCheck.ReadWriteSubTree).SetValue("FriendlyTypeName", "@%SystemRoot%\System32\shimgvw.dll,-302", RegistryValueKind.ExpandString)
         My.Computer.Registry.CurrentUser.CreateSubKey("Software\Classes\7GIF\DefaultIcon", RegistryKeyPermissionCheck.ReadWriteSubTree).SetValue("", "shimgvw.dll,2", RegistryValueKind.String)
@@ -492,7 +492,7 @@ End Sub
 
                 ButtonAssociate.Text = LanguageManager.GetLanguageString(168)
 
-                If Not My.Computer.Registry.GetValue("HKEY_CURRENT_USER\" & ActualAssociation & "\shell\open\command", "", Nothing) = Nothing Then
+                If Not My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Classes\" & ActualAssociation & "\shell\open\command", "", Nothing) = Nothing Then
                     Label2.Text = LanguageManager.GetLanguageString(166)
                 Else
                     Label2.Text = LanguageManager.GetLanguageString(167)

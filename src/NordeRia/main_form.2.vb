@@ -616,10 +616,10 @@ Partial Public Class main_form
             ' The busy label is hidden before any message box is shown.
             ThreadEnded()
             ' A reply of "false" means no newer version. Any other reply is offered, and it is
-            ' opened only if it is an http or https address.
+            ' opened only if it is an http or https address on the update server's own host.
             If HtmlCodeText <> "false" Then
                 If ShowMessage(Me, LanguageManager.GetLanguageString(194), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                    If HtmlCodeText.StartsWith("http://", StringComparison.OrdinalIgnoreCase) OrElse HtmlCodeText.StartsWith("https://", StringComparison.OrdinalIgnoreCase) Then
+                    If HtmlCodeText.StartsWith("http://www.updates.example/", StringComparison.OrdinalIgnoreCase) OrElse HtmlCodeText.StartsWith("https://www.updates.example/", StringComparison.OrdinalIgnoreCase) Then
                         OpenAddress(HtmlCodeText)
                     End If
                 End If
@@ -730,7 +730,7 @@ Partial Public Class main_form
             ' Past the last frame, playback wraps to 0 when looping and otherwise stops.
             If findex = fcount Then
                 If LoopAnim = False Then
-                    Stop_Click(Me, e)
+                    PictureBox1.Invoke(New EventHandler(AddressOf Stop_Click), Me, e)
                     Exit Sub
                 Else
                     findex = 0
@@ -738,9 +738,9 @@ Partial Public Class main_form
             End If
         Else
             findex -= 1
-            If findex = 0 Then
+            If findex < 0 Then
                 If LoopAnim = False Then
-                    Stop_Click(Me, e)
+                    PictureBox1.Invoke(New EventHandler(AddressOf Stop_Click), Me, e)
                     Exit Sub
                 Else
                     findex = fcount - 1

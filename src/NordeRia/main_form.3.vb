@@ -633,12 +633,12 @@ Partial Public Class main_form
             FileToBeOpened = Playlist_Paths(index + 1).ToString
             NewIndex = index + 1
         End If
-        ' Entries whose files no longer exist on disk are skipped.
+        ' Entries whose files no longer exist on disk are skipped, for one lap of the list at most.
         If Not File.Exists(FileToBeOpened) Then
             Dim n As Integer = 1
 
 
-            While Not File.Exists(FileToBeOpened)
+            While Not File.Exists(FileToBeOpened) And n < Playlist_Names.Items.Count
                 n += 1
                 If index + n > Playlist_Names.Items.Count - 1 Then
                     FileToBeOpened = Playlist_Paths(index + n - Playlist_Names.Items.Count).ToString

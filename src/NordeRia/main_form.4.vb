@@ -21,12 +21,13 @@ Partial Public Class main_form
             FilePath = Playlist_Paths(idx - 1).ToString
             FileIndex = idx - 1
         End If
-        ' The scan starts at s = 2 because idx - 1 was already tried. Indexes below zero wrap by
-        ' adding the item count, e.g. count 5, idx 1, s 2 gives index 4.
+        ' The scan starts at s = 2 because idx - 1 was already tried, and stops after one lap of
+        ' the list. Indexes below zero wrap by adding the item count, e.g. count 5, idx 1, s 2
+        ' gives index 4.
         If Not System.IO.File.Exists(FilePath) Then
             Dim trovato As Boolean = False
             Dim s As Integer = 1
-            Do While trovato = False
+            Do While trovato = False And s < Playlist_Names.Items.Count
                 s += 1
                 If idx - s < 0 Then
                     FilePath = Playlist_Paths(Playlist_Names.Items.Count + idx - s).ToString
@@ -134,7 +135,7 @@ Partial Public Class main_form
             End If
         End If
         If fileattr = "" Then
-            NonIndexed = LanguageManager.GetLanguageString(206)
+            fileattr = LanguageManager.GetLanguageString(206)
         End If
         MessageBox.Show(LanguageManager.GetLanguageString(207) + FileOpen + Environment.NewLine + LanguageManager.GetLanguageString(208) + framecountText + Environment.NewLine + LanguageManager.GetLanguageString(209) + FileSizeString + Environment.NewLine + LanguageManager.GetLanguageString(210) + fileattr + Environment.NewLine + LanguageManager.GetLanguageString(211) + CreationDate + Environment.NewLine + LanguageManager.GetLanguageString(212) + ModifiedDate + Environment.NewLine + LanguageManager.GetLanguageString(213) + AccessDate + Environment.NewLine + LanguageManager.GetLanguageString(214) + gif.Width.ToString + "x" + gif.Height.ToString + LanguageManager.GetLanguageString(215) + Environment.NewLine + LanguageManager.GetLanguageString(216) + gif.HorizontalResolution.ToString + "x" + gif.VerticalResolution.ToString + " DPI" + Environment.NewLine + LanguageManager.GetLanguageString(217) + fcount.ToString, LanguageManager.GetLanguageString(130), MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
@@ -335,7 +336,7 @@ Partial Public Class main_form
             Case 1
                 ' The quality dialog is shown only for filter 1. Its track bar value times 5
                 ' becomes the encoder quality, e.g. 18 gives 90.
-                If QualityForm.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+                If QualityForm.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then GoTo esci
                 Dim myEncoder As System.Drawing.Imaging.Encoder
                 Dim myEncoderParameter As System.Drawing.Imaging.EncoderParameter
                 Dim myEncoderParameters As System.Drawing.Imaging.EncoderParameters
@@ -390,7 +391,7 @@ esci:
         If SaveFileDialog1.FileName = "" Then GoTo esci
         If SaveFileDialog1.FilterIndex = 1 Then
             ' The quality is asked for once before the loop and used for every frame.
-            If QualityForm.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+            If QualityForm.ShowDialog(Me) <> System.Windows.Forms.DialogResult.OK Then GoTo esci
         End If
         ' The frame on screen is remembered so it can be selected again after the loop has moved
         ' the active frame through the whole image.
@@ -408,7 +409,9 @@ esci:
                 Dim b As New Bitmap(gif.Width, gif.Height)
                 Dim gr As Graphics = Graphics.FromImage(b)
                 gr.Clear(PictureBox1.BackColor)
-                gr.DrawImage(New Bitmap(gif), New Point(0, 0))
+                Dim frame As New Bitmap(gif)
+                gr.DrawImage(frame, New Point(0, 0))
+                frame.Dispose()
                 PictureBox2.Image = b.Clone
                 gr.Dispose()
                 b.Dispose()
@@ -440,6 +443,8 @@ esci:
                 Case 6
                     PictureBox2.Image.Save(filename & "_" & i & ".wmf", Imaging.ImageFormat.Wmf)
             End Select
+            PictureBox2.Image.Dispose()
+            PictureBox2.Dispose()
         Next
         gif.SelectActiveFrame(GifFrameDimension, CurrentIndex)
 esci:

@@ -286,7 +286,7 @@ Partial Public Class main_form
                     Next
                 Else
                     Dim ext As String = Path.GetExtension(FilePath)
-                    If ext = ".gif" Then
+                    If String.Equals(ext, ".gif", StringComparison.OrdinalIgnoreCase) Then
                         Playlist_add(FilePath)
                     End If
                 End If
@@ -299,7 +299,7 @@ Partial Public Class main_form
 
     Private Sub OtherGIFFiles_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Playlist_Names.DragEnter
         ' Effect starts as None and becomes Copy only if at least one dropped path is a folder or
-        ' a ".gif" file. The extension test is case-sensitive.
+        ' a ".gif" file, in any case.
         e.Effect = DragDropEffects.None
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) = True Then
@@ -310,7 +310,7 @@ Partial Public Class main_form
                         e.Effect = DragDropEffects.Copy
                     Else
                         Dim ext As String = Path.GetExtension(droppedPath)
-                        If ext = ".gif" Then
+                        If String.Equals(ext, ".gif", StringComparison.OrdinalIgnoreCase) Then
                             e.Effect = DragDropEffects.Copy
                         End If
                     End If
@@ -320,7 +320,7 @@ Partial Public Class main_form
                     e.Effect = DragDropEffects.Copy
                 Else
                     Dim ext As String = Path.GetExtension(FilePath(0))
-                    If ext = ".gif" Then
+                    If String.Equals(ext, ".gif", StringComparison.OrdinalIgnoreCase) Then
                         e.Effect = DragDropEffects.Copy
                     End If
                 End If
@@ -411,10 +411,12 @@ Partial Public Class main_form
                 Playlist_Names.Select()
                 Playlist_Names.SelectedIndex = index - 1
 
-                ' PlayingIndex moves with the item only when the item being moved is the one
-                ' playing.
+                ' PlayingIndex follows the playing item, whether it is the one moved or the one
+                ' it swaps places with.
                 If index = PlayingIndex Then
                     PlayingIndex -= 1
+                ElseIf index - 1 = PlayingIndex Then
+                    PlayingIndex += 1
                 End If
 
             End If
@@ -448,10 +450,12 @@ Partial Public Class main_form
                 Playlist_Names.Select()
                 Playlist_Names.SelectedIndex = index + 1
 
-                ' PlayingIndex moves with the item only when the item being moved is the one
-                ' playing.
+                ' PlayingIndex follows the playing item, whether it is the one moved or the one
+                ' it swaps places with.
                 If index = PlayingIndex Then
                     PlayingIndex += 1
+                ElseIf index + 1 = PlayingIndex Then
+                    PlayingIndex -= 1
                 End If
 
             End If

@@ -33,6 +33,10 @@ Public Class LoadTests
     <Fact>
     Public Sub PathGivenAtStartOpensAndPlays()
         Dim gif = Ui.MakeGif(Path.Combine(Dir, "anim one.gif"), 4)
+        ' A quoted path split at its space is rejoined and unquoted.
+        Dim args As New ObjectModel.ReadOnlyCollection(Of String)(("""" & gif & """").Split(" "c))
+        Ui.Call_(My.MyProject.Application, "OnStartup", New ApplicationServices.StartupEventArgs(args))
+        Assert.Equal(gif, main_form.FileOpen)
         Ui.WithForm(Sub(f)
             Assert.Equal("anim one.gif - 7GIF", f.Text)
             Assert.False(f.LabelMain.Visible)

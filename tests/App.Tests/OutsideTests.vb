@@ -32,6 +32,19 @@ Public Class OutsideTests
         Assert.StartsWith("A new update is available", CheckForUpdates("99.0.0.0", "Yes"))
         Assert.Equal({"http://www.updates.example/downloads/7gif-99.0.0.0.zip"}, File.ReadAllLines(log))
         Assert.StartsWith("There was an error while searching for updates", CheckForUpdates(Nothing, "OK"))
+        ' A reply naming another host is offered but not opened.
+        Using other As New Net.HttpListener()
+            other.Prefixes.Add("http://*:8932/")
+            other.Start()
+            other.BeginGetContext(Sub(r)
+                                      Dim c = other.EndGetContext(r)
+                                      Dim body = Text.Encoding.UTF8.GetBytes("http://elsewhere.example/7gif.zip")
+                                      c.Response.OutputStream.Write(body, 0, body.Length)
+                                      c.Response.Close()
+                                  End Sub, Nothing)
+            Assert.StartsWith("A new update is available", CheckForUpdates(Nothing, "Yes"))
+        End Using
+        Assert.Equal(1, File.ReadAllLines(log).Length)
     End Sub
 End Class
 

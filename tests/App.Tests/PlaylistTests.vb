@@ -65,6 +65,13 @@ Public Class PlaylistTests
             Assert.Equal({"a", "b", "c"}, Names(f))
             AssertInStep(f)
             f.Playlist_Names.SelectedIndex = 1
+            f.ToolStripButtonMoveUp.PerformClick()
+            Assert.Equal({"b", "a", "c"}, Names(f))
+            AssertInStep(f)
+            f.ToolStripButtonMoveDown.PerformClick()
+            Assert.Equal({"a", "b", "c"}, Names(f))
+            AssertInStep(f)
+            f.Playlist_Names.SelectedIndex = 1
             f.ToolStripButtonRemove.PerformClick()
             Assert.Equal({"a", "c"}, Names(f))
             AssertInStep(f)
@@ -124,6 +131,13 @@ Public Class PlaylistTests
             f.ToolStripButtonPrev_file.PerformClick()
             Assert.Equal(gifs(1), main_form.FileOpen)
             AssertInStep(f)
+            ' With every file gone, each search stops after one lap and nothing opens.
+            For Each g In gifs
+                File.Delete(g)
+            Next
+            f.ToolStripButtonNext_file.PerformClick()
+            f.ToolStripButtonPrev_file.PerformClick()
+            Assert.Equal(gifs(1), main_form.FileOpen)
         End Sub, gifs(1))
     End Sub
 

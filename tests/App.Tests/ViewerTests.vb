@@ -143,7 +143,22 @@ Public Class AnimationTests
             Ui.WithSettings("Loop=" & loops, Sub(f)
                 Ui.Pump(1000)
                 Assert.Equal(loops, OpenTests.Playing(f))
-                If Not loops Then Assert.Equal(0, main_form.findex)
+                If loops Then
+                    ' Played backwards, frame 0 shows too and the loop goes on.
+                    f.GetType().GetField("PlayReverse", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, True)
+                    Ui.Pump(200)
+                    Dim seen As New HashSet(Of Integer)
+                    Assert.True(Ui.WaitFor(Function() seen.Add(main_form.findex) AndAlso seen.Count = 3, 3000))
+                Else
+                    Assert.Equal(0, main_form.findex)
+                    ' The end is handled on the window's thread.
+                    Dim textSetOn As Threading.Thread = Nothing
+                    AddHandler f.ToolStripButtonPlayPause.TextChanged, Sub() textSetOn = Threading.Thread.CurrentThread
+                    Ui.Key(f, Keys.Space)
+                    Ui.Pump(1000)
+                    Assert.False(OpenTests.Playing(f))
+                    Assert.Same(Threading.Thread.CurrentThread, textSetOn)
+                End If
             End Sub, OpenTests.Gif("loop.gif", 3))
         Next
     End Sub
