@@ -481,12 +481,14 @@ Public Class LanguageManager
                 ' Removes four characters starting one before the marker: the character before it,
                 ' the backslash, the n and the character after it. For "a \n b", position is 2,
                 ' and removing indices 1 to 4 leaves "ab". The marker must have at least one
-                ' character on each side. If the marker is missing, IndexOf gives -1 and Remove
-                ' throws. Only the first marker is replaced.
-                s = s.Remove(position - 1, 4)
-                ' Puts the line break where the removed span began, so "ab" becomes "a", new line,
-                ' "b".
-                s = s.Insert(position - 1, Environment.NewLine)
+                ' character on each side; without such a marker the text is returned as read, so
+                ' a missing key gives "". Only the first marker is replaced.
+                If position > 0 AndAlso position + 3 <= s.Length Then
+                    s = s.Remove(position - 1, 4)
+                    ' Puts the line break where the removed span began, so "ab" becomes "a", new
+                    ' line, "b".
+                    s = s.Insert(position - 1, Environment.NewLine)
+                End If
                 Return s
 
             Else ' if the string fits in only one row, no replacement is needed.

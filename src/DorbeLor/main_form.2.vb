@@ -21,6 +21,7 @@ Partial Public Class main_form
     Public Shared HideToolbar As Boolean
     Public Shared OSD As Boolean
     Dim IsPlaying As Boolean
+    Dim PausedOnLostFocus As Boolean
     Dim OtherGIFFiles As ListBox
     ''' <summary>
     ''' Speed is a playback multiplier, kept between 0.25 and 4 by the speed handlers.
@@ -111,13 +112,14 @@ Partial Public Class main_form
         Else
             fname = OtherGIFFiles.Items(index + 1).ToString
         End If
-        ' Files in the list that no longer exist on disk are skipped.
+        ' Files in the list that no longer exist on disk are skipped, for one lap of the list at
+        ' most.
         If Not System.IO.File.Exists(fname) Then
             Dim newix As Integer = 1
-            While Not System.IO.File.Exists(fname)
+            While Not System.IO.File.Exists(fname) And newix < OtherGIFFiles.Items.Count
                 newix += 1
                 If index + newix > OtherGIFFiles.Items.Count - 1 Then
-                    fname = OtherGIFFiles.Items(newix - 1).ToString
+                    fname = OtherGIFFiles.Items(index + newix - OtherGIFFiles.Items.Count).ToString
                 Else
                     fname = OtherGIFFiles.Items(index + newix).ToString
                 End If
@@ -131,6 +133,8 @@ Partial Public Class main_form
 
     Private Sub Prev_file_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPrev_file.Click
         Dim index As Integer = OtherGIFFiles.FindStringExact(FileOpen)
+        ' When FileOpen is not in the list, the search starts past its end, at the last item.
+        If index = -1 Then index = OtherGIFFiles.Items.Count
         Dim fname As String
         ' Moving back from the first file wraps around to the last.
         If index = 0 Then
@@ -140,10 +144,10 @@ Partial Public Class main_form
         End If
         If Not System.IO.File.Exists(fname) Then
             Dim newix As Integer = 1
-            While Not System.IO.File.Exists(fname)
+            While Not System.IO.File.Exists(fname) And newix < OtherGIFFiles.Items.Count
                 newix += 1
                 If index - newix < 0 Then
-                    fname = OtherGIFFiles.Items(OtherGIFFiles.Items.Count - newix).ToString
+                    fname = OtherGIFFiles.Items(OtherGIFFiles.Items.Count + index - newix).ToString
                 Else
                     fname = OtherGIFFiles.Items(index - newix).ToString
                 End If
@@ -389,7 +393,7 @@ Partial Public Class main_form
                             ' Index 1 of the GDI+ encoder list is used as the JPEG encoder.
                             q.Image.Save(SaveFileDialog1.FileName, jgpEncoder(1), d)
                         Else
-                            Exit Sub
+                            GoTo esci
                         End If
                     Case 3
                         ' The frame at findex is selected before saving, so the GIF file holds the
@@ -405,6 +409,7 @@ Partial Public Class main_form
                 End Select
             End If
         End If
+esci:
         If wasPlaying Then Play()
     End Sub
 
@@ -425,8 +430,8 @@ Partial Public Class main_form
             If SaveFileDialog1.FileName <> "" Then
                 If SaveFileDialog1.FilterIndex = 1 Then
                     Dim iht As DialogResult = QualityForm.ShowDialog(Me)
-                    ' This parses as (iht = OK) = False, so it exits on any result other than OK.
-                    If iht = Windows.Forms.DialogResult.OK = False Then Exit Sub
+                    ' This parses as (iht = OK) = False, so any result other than OK skips the save.
+                    If iht = Windows.Forms.DialogResult.OK = False Then GoTo esci
                 End If
                 Dim actualframe As Integer = findex
                 ' This removes everything from the last dot onward to get the base name for
@@ -464,6 +469,7 @@ Partial Public Class main_form
                 gif.SelectActiveFrame(FrameDimension.Time, actualframe)
             End If
         End If
+esci:
         If wasPlaying Then Play()
     End Sub
 
@@ -601,16 +607,19 @@ Partial Public Class main_form
         If PauseOnLostFocus Then
             If IsPlaying Then
                 Pausa()
+                PausedOnLostFocus = True
             End If
         End If
     End Sub
 
     ''' <summary>
-    ''' With PauseOnLostFocus on, regaining focus starts playback whenever IsPlaying is false.
+    ''' With PauseOnLostFocus on, regaining focus starts playback again only if losing focus
+    ''' paused it.
     ''' </summary>
     Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As EventArgs)
         If PauseOnLostFocus Then
-            If Not IsPlaying Then
+            If PausedOnLostFocus Then
+                PausedOnLostFocus = False
                 Play()
             End If
         End If

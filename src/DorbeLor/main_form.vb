@@ -428,9 +428,11 @@ Partial Public Class main_form
                     End If
                 End If
             Catch ex As Exception
-                ' Restores the same no-image state as the non-GIF branch above. Keep the two in
-                ' step.
+                ' Restores the same no-image state as the non-GIF branch above, with no image
+                ' kept. Keep the two in step.
                 MessageBox.Show(ex.Message, My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                If gif IsNot Nothing Then gif.Dispose()
+                gif = Nothing
 
                 main_form.Label1.Visible = True
                 main_form.Timer1.Enabled = False

@@ -343,8 +343,10 @@ Private Sub ButtonResetPrev_Click(ByVal sender As System.Object, ByVal e As Syst
         My.Computer.Registry.CurrentUser.DeleteSubKeyTree("Software\Classes\.gif")
     End If
 
-    ' The ProgID is always removed, whichever branch ran above.
+    ' The ProgID is always removed, whichever branch ran above. The restored handler, if any, is
+    ' now the one in use, so associating again keeps it as the previous one.
     My.Computer.Registry.CurrentUser.DeleteSubKeyTree("Software\Classes\7GIF")
+    ActualAssociation = PreviousAssociation
 
     ButtonResetPrev.Enabled = False
     ButtonAssociate.Enabled = True

@@ -93,9 +93,10 @@ Partial Public Class main_form
         LanguageManager.Language = nSize.ToString
         GetPrivateProfileString("Window", "State", "0", nSize, nSize.Capacity, IniPath)
         WindowState = nSize.ToString
-        ' Major and Minor are joined as digits and cut to two, so 6.1 gives 61 and 10.0 gives 10.
+        ' Major and Minor are joined as digits, cut to two after a one-digit major, so 6.1 gives 61
+        ' and 10.0 gives 100.
         Dim WinVersion As Integer = CInt(CStr(Environment.OSVersion.Version.Major) & CStr(Environment.OSVersion.Version.Minor))
-        If Len(WinVersion.ToString) > 2 Then WinVersion = WinVersion.ToString.Remove(2, 1)
+        If Len(WinVersion.ToString) > 2 And Environment.OSVersion.Version.Major < 10 Then WinVersion = WinVersion.ToString.Remove(2, 1)
         GetPrivateProfileString("Settings", "AlwaysOnTop", "False", nSize, nSize.Capacity, IniPath)
         TopMost = nSize.ToString
         If TopMost = True Then

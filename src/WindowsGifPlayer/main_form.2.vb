@@ -112,9 +112,9 @@ Partial Public Class main_form
         ' Major and Minor are joined as digits, so 5.1 gives 51, 6.1 gives 61 and 6.2 gives 62.
         ' Every later version check compares against these two-digit numbers.
         Dim WinVersion As Integer = CInt(CStr(Environment.OSVersion.Version.Major) & CStr(Environment.OSVersion.Version.Minor))
-        ' A three-digit result drops its third digit. For example, 10.0 first gives "100" and then
-        ' 10.
-        If Len(WinVersion.ToString) > 2 Then WinVersion = WinVersion.ToString.Remove(2, 1)
+        ' A three-digit result from a one-digit major drops its third digit. 10.0 stays 100, above
+        ' every version named here.
+        If Len(WinVersion.ToString) > 2 And Environment.OSVersion.Version.Major < 10 Then WinVersion = WinVersion.ToString.Remove(2, 1)
         GetPrivateProfileString("Settings", "AlwaysOnTop", "False", nSize, nSize.Capacity, IniPath) 'Get the setting value from INI
         ' Only the True case swaps the icon. False keeps the designer image and changes only the
         ' text.
@@ -253,7 +253,7 @@ Partial Public Class main_form
             UseTaskToolBar = False
         End If
         ' 5.0 gives 50 and passes, and anything older asks first. Application.Exit returns to the
-        ' caller, so the remaining steps of this handler still run after a No.
+        ' caller, so the handler returns at once after a No.
         If Val(WinVersion) < 50 Then 'Check if the Windows version is supported
             Dim RetDlgError As MsgBoxResult
             If Language = "en" Then
@@ -281,7 +281,7 @@ Partial Public Class main_form
             End If
             ' If Language matches none of the four codes, no dialog is shown and the result keeps
             ' its default value, which is not No, so startup continues.
-            If RetDlgError = MsgBoxResult.No Then Application.Exit()
+            If RetDlgError = MsgBoxResult.No Then Application.Exit() : Exit Sub
         End If
         ' Only values above 62 count as unknown, such as 6.3 giving 63. 10.0 becomes 10 and meets
         ' the check above instead.
@@ -310,7 +310,7 @@ Partial Public Class main_form
                     "¿está seguro de que desea continuar?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical,
                    My.Application.Info.Title & " - versión de Windows desconocida")
             End If
-            If RetDlgUnknown = MsgBoxResult.No Then Application.Exit()
+            If RetDlgUnknown = MsgBoxResult.No Then Application.Exit() : Exit Sub
         End If
         ' HKEY_CLASSES_ROOT merges per-user and machine-wide classes, so this matches an
         ' association made in either hive.

@@ -32,6 +32,7 @@ Partial Public Class main_form
     Public Shared FileOpen As String
 
     Dim IsPlaying As Boolean
+    Dim PausedOnLostFocus As Boolean
     Dim OtherGIFFiles As ListBox
     Dim PlayReverse As Boolean
     Dim UseCustomDrawPoint As Boolean
@@ -334,10 +335,11 @@ Partial Public Class main_form
 
         Exit Sub
 
-' Error path. It mirrors the non-GIF reset above and leaves gif as whatever was assigned before
-' the failure.
+' Error path. It mirrors the non-GIF reset above and keeps no image.
 errore:
         MsgBox(Err.Description, MsgBoxStyle.Critical, My.Application.Info.Title)
+        If gif IsNot Nothing Then gif.Dispose()
+        gif = Nothing
 
         main_form.Label1.Visible = True
 

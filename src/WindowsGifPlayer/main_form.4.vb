@@ -459,7 +459,7 @@ Partial Public Class main_form
                         ' by MIME type. The result depends on the order that list comes back in.
                         pb.Image.Save(SaveFileDialog1.FileName, myEncoders(1), myEncoderParameters)
                     Else
-                        Exit Sub
+                        GoTo esci
                     End If
                 Case 2  'BMP
                     pb.Image.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Bmp)
@@ -477,6 +477,7 @@ Partial Public Class main_form
                     pb.Image.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Wmf)
             End Select
         End If
+esci:
         If statusPlayGif Then
             Play()
         End If

@@ -63,7 +63,7 @@ Namespace WindowsGifPlayer
                 If SaveFileDialog1.FilterIndex = 1 Then                                             'Mostro la maschera per la qualità del JPEG
                     Dim result As DialogResult = QualityForm.ShowDialog(Me)
                     If result <> DialogResult.OK Then
-                        Exit Sub
+                        GoTo esci
                     End If
                 End If
 
@@ -112,7 +112,7 @@ Namespace WindowsGifPlayer
                 Next
                 gif.SelectActiveFrame(FrameDimension.Time, it)
             End If
-
+esci:
             If [resume] = True Then
                 Play()                                                      'Se l'animazione è ripresa procedo colla riproduzione
             End If
@@ -362,6 +362,7 @@ Namespace WindowsGifPlayer
                 ' Only a running animation is paused here, so a stopped one is left alone.
                 If IsPlaying = True Then
                     Pausa()
+                    PausedOnLostFocus = True
                 End If
             End If
         End Sub
@@ -369,9 +370,10 @@ Namespace WindowsGifPlayer
         Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
             'Avvio l'esecuzione dell'animazione se l'utente ritorna a dare il focus a Grip:
             If PauseOnLostFocus = True Then
-                ' Playback starts whenever IsPlaying is False while PauseOnLostFocus is set,
-                ' whatever caused the pause.
-                If IsPlaying = False Then
+                ' Playback starts again only if losing focus paused it, not after the user's own
+                ' pause or a close.
+                If PausedOnLostFocus = True Then
+                    PausedOnLostFocus = False
                     Play()
                 End If
             End If

@@ -195,9 +195,9 @@ Public Class settings
                 ' Pending window messages are processed after the buttons become visible and
                 ' before their enabled state is copied from main_form.
                 Application.DoEvents()
-                main_form.thumbButtonPlayPause.Enabled = main_form.Prev_file.Enabled
-                main_form.thumbButtonPrev.Enabled = main_form.Next_file.Enabled
-                main_form.thumbButtonNext.Enabled = main_form.ToolStripButton1.Enabled
+                main_form.thumbButtonPlayPause.Enabled = main_form.ToolStripButton1.Enabled
+                main_form.thumbButtonPrev.Enabled = main_form.Prev_file.Enabled
+                main_form.thumbButtonNext.Enabled = main_form.Next_file.Enabled
             Else
                 main_form.thumbButtonPlayPause.Visible = False
                 main_form.thumbButtonPrev.Visible = False
@@ -259,10 +259,10 @@ Public Class settings
         ' Copies the main window's TopMost so this dialog is not covered when the main window is
         ' always on top.
         Me.TopMost = main_form.TopMost
-        ' A two-digit major version gives three digits, and Remove(2, 1) drops the third
-        ' character, so "100" becomes 10. This runs only in Load, so anything reading
+        ' A one-digit major version with a two-digit minor gives three digits, and Remove(2, 1)
+        ' drops the third character. 10.0 stays 100. This runs only in Load, so anything reading
         ' WindowsVersion earlier sees the untrimmed value.
-        If Len(WindowsVersion.ToString()) > 2 Then
+        If Len(WindowsVersion.ToString()) > 2 And Environment.OSVersion.Version.Major < 10 Then
             WindowsVersion = CInt(WindowsVersion.ToString().Remove(2, 1))
         End If
         ' TempLanguage is the language shown while the dialog is open. main_form.Language changes
@@ -448,9 +448,10 @@ Public Class settings
                 "Software\Classes\7GIF\DefaultIcon", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree).SetValue("", "%SystemRoot%\System32\imageres.dll,-71", Microsoft.Win32.RegistryValueKind.String)
         End If
         ' Assumes the executable is named after the assembly and sits in the application
-        ' directory. %1 receives the path of the opened file.
+        ' directory. %1 receives the path of the opened file, quoted so a path with spaces stays one
+        ' argument.
         My.Computer.Registry.CurrentUser.CreateSubKey( _
-            "Software\Classes\7GIF\shell\open\command", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree).SetValue("", """" & My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & ".exe"" %1", Microsoft.Win32.RegistryValueKind.String)
+            "Software\Classes\7GIF\shell\open\command", Microsoft.Win32.RegistryKeyPermissionCheck.ReadWriteSubTree).SetValue("", """" & My.Application.Info.DirectoryPath & "\" & My.Application.Info.AssemblyName & ".exe"" ""%1""", Microsoft.Win32.RegistryValueKind.String)
         ' Keeps the in-memory state in step with the registry, so a second click sees 7GIF and
         ' does not store it as the previous association.
         ActualAssociation = "7GIF"
@@ -498,8 +499,10 @@ Public Class settings
         ' only the remaining entries, including machine-wide ones.
         My.Computer.Registry.CurrentUser.DeleteSubKeyTree( _
             "Software\Classes\7GIF")
-        ' ActualAssociation and PreviousAssociation keep their values here. They are refreshed the
-        ' next time ChangeLanguage runs.
+        ' ActualAssociation becomes what was restored (Nothing when nothing was), so associating
+        ' again keeps it as the previous association. PreviousAssociation keeps its value here
+        ' and is refreshed the next time ChangeLanguage runs.
+        ActualAssociation = PreviousAssociation
         ButtonResetPrev.Enabled = False
         ButtonAssociate.Enabled = True
         If WindowsVersion >= 61 Then
