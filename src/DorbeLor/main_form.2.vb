@@ -352,6 +352,9 @@ Partial Public Class main_form
             ToolStripMenuItemInfo.Enabled = True
             ToolStripMenuItemdel.Enabled = True
             ToolStripMenuItemZoom.Enabled = True
+            ' The two items disabled above without an image follow the rules OpenGIF uses.
+            SlideshowToolStripMenu.Enabled = OtherGIFFiles.Items.Count > 1
+            AnimationOptionsToolStripMenuItem.Enabled = fcount > 1
         End If
     End Sub
 
