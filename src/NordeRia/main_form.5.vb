@@ -509,13 +509,13 @@ Partial Public Class main_form
     ''' other value rebuilds the lists in their current order.
     ''' </summary>
     Private Sub Playlist_Sort(ListToSort As Integer)
-        Dim playlistitems As New List(Of FakeTuple(Of String, String, Integer, DateTime))
+        Dim playlistitems As New List(Of Tuple(Of String, String, Integer, DateTime))
         ' MaxIndex is taken before the lists are cleared below and is reused to rebuild them from
         ' the sorted copy.
         Dim MaxIndex As Integer = Playlist_Names.Items.Count - 1
 
         For i As Integer = 0 To MaxIndex
-            playlistitems.Add(New FakeTuple(Of String, String, Integer, DateTime)(Playlist_Names.Items(i).ToString, Playlist_Paths(i).ToString, Playlist_Sizes(i), Playlist_Dates(i)))
+            playlistitems.Add(New Tuple(Of String, String, Integer, DateTime)(Playlist_Names.Items(i).ToString, Playlist_Paths(i).ToString, Playlist_Sizes(i), Playlist_Dates(i)))
         Next
 
         Select Case ListToSort
@@ -532,7 +532,7 @@ Partial Public Class main_form
                     Dim k As Integer = rng.Next(n + 1)
                     ' The item at k is copied before playlistitems(k) is overwritten, so the swap
                     ' does not lose it.
-                    Dim value As New FakeTuple(Of String, String, Integer, DateTime)(playlistitems(k).Item1, playlistitems(k).Item2, playlistitems(k).Item3, playlistitems(k).Item4)
+                    Dim value As New Tuple(Of String, String, Integer, DateTime)(playlistitems(k).Item1, playlistitems(k).Item2, playlistitems(k).Item3, playlistitems(k).Item4)
                     playlistitems(k) = playlistitems(n)
                     playlistitems(n) = value
                 End While
