@@ -36,7 +36,7 @@ Partial Public Class main_form
     Private Delegate Function ShowMessageInvoker(owner As IWin32Window, message As String, buttons As MessageBoxButtons, icon As MessageBoxIcon) As DialogResult
 
     Friend WithEvents ToolStripButtonMoveUp As ToolStripButton
-    Friend WithEvents Panel1 As Panel
+    Friend WithEvents Playlist_Grip As Panel
     Friend WithEvents AlphanumericToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents Playlist_Names As ListBox
     Friend WithEvents SizeToolStripMenuItem As ToolStripMenuItem

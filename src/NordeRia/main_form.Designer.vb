@@ -24,7 +24,7 @@ Partial Class main_form
         Me.ToolStripSplitButtonZoom = New System.Windows.Forms.ToolStripSplitButton()
         Me.ToolStripButtonZoomPlus = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripButtonZoomMinus = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.ToolStripSeparator19 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButtonZoom100 = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripButtonZoomFit = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
@@ -33,7 +33,7 @@ Partial Class main_form
         Me.ToolStripButtonNext_file = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButtonOpen = New System.Windows.Forms.ToolStripButton()
-        Me.ToolStripSplitButton1 = New System.Windows.Forms.ToolStripSplitButton()
+        Me.ToolStripSplitButtonTools = New System.Windows.Forms.ToolStripSplitButton()
         Me.SalvaFotogrammaAttualeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveCurrentFrameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveAllFramesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -46,7 +46,7 @@ Partial Class main_form
         Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItemHidetoolbar = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStriptopmost = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BackgroundColorToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
         Me.CercaAggiornamentiOnlineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImpostazioniToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -58,7 +58,7 @@ Partial Class main_form
         Me.RightClickContextMenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.OpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CloseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItemdel = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItemDeleteContext = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItemInfo = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator15 = New System.Windows.Forms.ToolStripSeparator()
         Me.AnimationOptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -94,7 +94,7 @@ Partial Class main_form
         Me.Timer_language = New System.Windows.Forms.Timer(Me.components)
         Me.Playlist_Panel = New System.Windows.Forms.Panel()
         Me.Playlist_Names = New System.Windows.Forms.ListBox()
-        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.Playlist_Grip = New System.Windows.Forms.Panel()
         Me.Playlist_Toolbar = New System.Windows.Forms.ToolStrip()
         Me.ToolStripButtonAdd = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripButtonRemove = New System.Windows.Forms.ToolStripButton()
@@ -124,7 +124,7 @@ Partial Class main_form
         Me.ToolBar.CanOverflow = False
         Me.ToolBar.Dock = System.Windows.Forms.DockStyle.None
         Me.ToolBar.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonPlayPause, Me.ToolStripButtonStop, Me.ToolStripSplitButtonAnimOptions, Me.ToolStripSplitButtonZoom, Me.ToolStripSeparator1, Me.ToolStripButtonPrev_file, Me.ToolStripButtonPlaylist, Me.ToolStripButtonNext_file, Me.ToolStripSeparator3, Me.ToolStripButtonOpen, Me.ToolStripSplitButton1})
+        Me.ToolBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonPlayPause, Me.ToolStripButtonStop, Me.ToolStripSplitButtonAnimOptions, Me.ToolStripSplitButtonZoom, Me.ToolStripSeparator1, Me.ToolStripButtonPrev_file, Me.ToolStripButtonPlaylist, Me.ToolStripButtonNext_file, Me.ToolStripSeparator3, Me.ToolStripButtonOpen, Me.ToolStripSplitButtonTools})
         Me.ToolBar.Location = New System.Drawing.Point(88, 306)
         Me.ToolBar.Name = "ToolBar"
         Me.ToolBar.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
@@ -207,7 +207,7 @@ Partial Class main_form
         'ToolStripSplitButtonZoom
         '
         Me.ToolStripSplitButtonZoom.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.ToolStripSplitButtonZoom.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonZoomPlus, Me.ToolStripButtonZoomMinus, Me.ToolStripMenuItem1, Me.ToolStripButtonZoom100, Me.ToolStripButtonZoomFit})
+        Me.ToolStripSplitButtonZoom.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonZoomPlus, Me.ToolStripButtonZoomMinus, Me.ToolStripSeparator19, Me.ToolStripButtonZoom100, Me.ToolStripButtonZoomFit})
         Me.ToolStripSplitButtonZoom.Enabled = False
         Me.ToolStripSplitButtonZoom.Image = Global.My.Resources.Resources.zoom
         Me.ToolStripSplitButtonZoom.ImageTransparentColor = System.Drawing.Color.Magenta
@@ -229,10 +229,10 @@ Partial Class main_form
         Me.ToolStripButtonZoomMinus.ShortcutKeyDisplayString = "-"
         Me.ToolStripButtonZoomMinus.Size = New System.Drawing.Size(121, 22)
         '
-        'ToolStripMenuItem1
+        'ToolStripSeparator19
         '
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(118, 6)
+        Me.ToolStripSeparator19.Name = "ToolStripSeparator19"
+        Me.ToolStripSeparator19.Size = New System.Drawing.Size(118, 6)
         '
         'ToolStripButtonZoom100
         '
@@ -293,14 +293,14 @@ Partial Class main_form
         Me.ToolStripButtonOpen.Name = "ToolStripButtonOpen"
         Me.ToolStripButtonOpen.Size = New System.Drawing.Size(23, 22)
         '
-        'ToolStripSplitButton1
+        'ToolStripSplitButtonTools
         '
-        Me.ToolStripSplitButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.ToolStripSplitButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SalvaFotogrammaAttualeToolStripMenuItem, Me.ToolStripMenuItemDelete, Me.StampaFotogrammaToolStripMenuItem, Me.ProprietàFileGIFToolStripMenuItem, Me.ToolStripSeparator6, Me.SlideshowToolStripMenuItem, Me.ViewInFullScreenToolStripMenuItem, Me.ToolStripSeparator14, Me.ToolStripMenuItemHidetoolbar, Me.ToolStriptopmost, Me.SToolStripMenuItem, Me.ToolStripSeparator7, Me.CercaAggiornamentiOnlineToolStripMenuItem, Me.ImpostazioniToolStripMenuItem, Me.InformazioniSuToolStripMenuItem})
-        Me.ToolStripSplitButton1.Image = Global.My.Resources.Resources.options
-        Me.ToolStripSplitButton1.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.ToolStripSplitButton1.Name = "ToolStripSplitButton1"
-        Me.ToolStripSplitButton1.Size = New System.Drawing.Size(32, 22)
+        Me.ToolStripSplitButtonTools.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ToolStripSplitButtonTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SalvaFotogrammaAttualeToolStripMenuItem, Me.ToolStripMenuItemDelete, Me.StampaFotogrammaToolStripMenuItem, Me.ProprietàFileGIFToolStripMenuItem, Me.ToolStripSeparator6, Me.SlideshowToolStripMenuItem, Me.ViewInFullScreenToolStripMenuItem, Me.ToolStripSeparator14, Me.ToolStripMenuItemHidetoolbar, Me.ToolStriptopmost, Me.BackgroundColorToolStripMenuItem, Me.ToolStripSeparator7, Me.CercaAggiornamentiOnlineToolStripMenuItem, Me.ImpostazioniToolStripMenuItem, Me.InformazioniSuToolStripMenuItem})
+        Me.ToolStripSplitButtonTools.Image = Global.My.Resources.Resources.options
+        Me.ToolStripSplitButtonTools.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripSplitButtonTools.Name = "ToolStripSplitButtonTools"
+        Me.ToolStripSplitButtonTools.Size = New System.Drawing.Size(32, 22)
         '
         'SalvaFotogrammaAttualeToolStripMenuItem
         '
@@ -390,12 +390,12 @@ Partial Class main_form
         Me.ToolStriptopmost.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.T), System.Windows.Forms.Keys)
         Me.ToolStriptopmost.Size = New System.Drawing.Size(141, 22)
         '
-        'SToolStripMenuItem
+        'BackgroundColorToolStripMenuItem
         '
-        Me.SToolStripMenuItem.Image = Global.My.Resources.Resources.background_color
-        Me.SToolStripMenuItem.Name = "SToolStripMenuItem"
-        Me.SToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.B), System.Windows.Forms.Keys)
-        Me.SToolStripMenuItem.Size = New System.Drawing.Size(141, 22)
+        Me.BackgroundColorToolStripMenuItem.Image = Global.My.Resources.Resources.background_color
+        Me.BackgroundColorToolStripMenuItem.Name = "BackgroundColorToolStripMenuItem"
+        Me.BackgroundColorToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.B), System.Windows.Forms.Keys)
+        Me.BackgroundColorToolStripMenuItem.Size = New System.Drawing.Size(141, 22)
         '
         'ToolStripSeparator7
         '
@@ -454,7 +454,7 @@ Partial Class main_form
         '
         'RightClickContextMenu
         '
-        Me.RightClickContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem, Me.CloseToolStripMenuItem, Me.ToolStripMenuItemdel, Me.ToolStripMenuItemInfo, Me.ToolStripSeparator15, Me.AnimationOptionsToolStripMenuItem, Me.ToolStripMenuItemZoom, Me.ToolStripSeparator12, Me.SlideshowToolStripMenu, Me.ViewInFullScreenModeToolStripMenuItem, Me.ToolStripSeparator13, Me.ToolStripMenuItemPlaylist, Me.ToolStripMenuItemHidetoolbarContext, Me.WindowAlwaysOnTopToolStripMenuItem, Me.ChangeBackgroundColorToolStripMenuItem, Me.ToolStripSeparator11, Me.ExitToolStripMenuItem})
+        Me.RightClickContextMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem, Me.CloseToolStripMenuItem, Me.ToolStripMenuItemDeleteContext, Me.ToolStripMenuItemInfo, Me.ToolStripSeparator15, Me.AnimationOptionsToolStripMenuItem, Me.ToolStripMenuItemZoom, Me.ToolStripSeparator12, Me.SlideshowToolStripMenu, Me.ViewInFullScreenModeToolStripMenuItem, Me.ToolStripSeparator13, Me.ToolStripMenuItemPlaylist, Me.ToolStripMenuItemHidetoolbarContext, Me.WindowAlwaysOnTopToolStripMenuItem, Me.ChangeBackgroundColorToolStripMenuItem, Me.ToolStripSeparator11, Me.ExitToolStripMenuItem})
         Me.RightClickContextMenu.Name = "ContextMenuStrip1"
         Me.RightClickContextMenu.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
         Me.RightClickContextMenu.Size = New System.Drawing.Size(142, 314)
@@ -474,12 +474,12 @@ Partial Class main_form
         Me.CloseToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
         Me.CloseToolStripMenuItem.Size = New System.Drawing.Size(141, 22)
         '
-        'ToolStripMenuItemdel
+        'ToolStripMenuItemDeleteContext
         '
-        Me.ToolStripMenuItemdel.Image = Global.My.Resources.Resources.delete
-        Me.ToolStripMenuItemdel.Name = "ToolStripMenuItemdel"
-        Me.ToolStripMenuItemdel.ShortcutKeys = System.Windows.Forms.Keys.Delete
-        Me.ToolStripMenuItemdel.Size = New System.Drawing.Size(141, 22)
+        Me.ToolStripMenuItemDeleteContext.Image = Global.My.Resources.Resources.delete
+        Me.ToolStripMenuItemDeleteContext.Name = "ToolStripMenuItemDeleteContext"
+        Me.ToolStripMenuItemDeleteContext.ShortcutKeys = System.Windows.Forms.Keys.Delete
+        Me.ToolStripMenuItemDeleteContext.Size = New System.Drawing.Size(141, 22)
         '
         'ToolStripMenuItemInfo
         '
@@ -705,7 +705,7 @@ Partial Class main_form
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.Playlist_Panel.BackColor = System.Drawing.Color.AliceBlue
         Me.Playlist_Panel.Controls.Add(Me.Playlist_Names)
-        Me.Playlist_Panel.Controls.Add(Me.Panel1)
+        Me.Playlist_Panel.Controls.Add(Me.Playlist_Grip)
         Me.Playlist_Panel.Controls.Add(Me.Playlist_Toolbar)
         Me.Playlist_Panel.Location = New System.Drawing.Point(265, 54)
         Me.Playlist_Panel.Name = "Playlist_Panel"
@@ -727,15 +727,15 @@ Partial Class main_form
         Me.Playlist_Names.Size = New System.Drawing.Size(144, 210)
         Me.Playlist_Names.TabIndex = 3
         '
-        'Panel1
+        'Playlist_Grip
         '
-        Me.Panel1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+        Me.Playlist_Grip.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.Panel1.Cursor = System.Windows.Forms.Cursors.SizeWE
-        Me.Panel1.Location = New System.Drawing.Point(0, 1)
-        Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(4, 244)
-        Me.Panel1.TabIndex = 2
+        Me.Playlist_Grip.Cursor = System.Windows.Forms.Cursors.SizeWE
+        Me.Playlist_Grip.Location = New System.Drawing.Point(0, 1)
+        Me.Playlist_Grip.Name = "Playlist_Grip"
+        Me.Playlist_Grip.Size = New System.Drawing.Size(4, 244)
+        Me.Playlist_Grip.TabIndex = 2
         '
         'Playlist_Toolbar
         '

@@ -69,7 +69,7 @@ Partial Public Class main_form
             NordeRia.main_form.ToolStripMenuItemHidetoolbar.Text = LanguageManager.GetLanguageString(119)
         End If
         NordeRia.main_form.ExitToolStripMenuItem.Text = LanguageManager.GetLanguageString(120)
-        NordeRia.main_form.ToolStripSplitButton1.Text = LanguageManager.GetLanguageString(121)
+        NordeRia.main_form.ToolStripSplitButtonTools.Text = LanguageManager.GetLanguageString(121)
         ' A borderless form counts as full screen.
         If NordeRia.main_form.FormBorderStyle = FormBorderStyle.None Then
             NordeRia.main_form.ViewInFullScreenToolStripMenuItem.Text = LanguageManager.GetLanguageString(122)
@@ -93,9 +93,9 @@ Partial Public Class main_form
         NordeRia.main_form.ProprietàFileGIFToolStripMenuItem.Text = LanguageManager.GetLanguageString(130)
 
         NordeRia.main_form.ToolStripMenuItemDelete.Text = LanguageManager.GetLanguageString(224)
-        NordeRia.main_form.ToolStripMenuItemdel.Text = LanguageManager.GetLanguageString(224)
+        NordeRia.main_form.ToolStripMenuItemDeleteContext.Text = LanguageManager.GetLanguageString(224)
         NordeRia.main_form.ToolStripMenuItemInfo.Text = LanguageManager.GetLanguageString(130)
-        NordeRia.main_form.SToolStripMenuItem.Text = LanguageManager.GetLanguageString(131)
+        NordeRia.main_form.BackgroundColorToolStripMenuItem.Text = LanguageManager.GetLanguageString(131)
         NordeRia.main_form.ChangeBackgroundColorToolStripMenuItem.Text = LanguageManager.GetLanguageString(131)
         NordeRia.main_form.CercaAggiornamentiOnlineToolStripMenuItem.Text = LanguageManager.GetLanguageString(132)
         NordeRia.main_form.ImpostazioniToolStripMenuItem.Text = LanguageManager.GetLanguageString(133)
@@ -122,7 +122,7 @@ Partial Public Class main_form
     ''' on the default form instance.
     ''' </summary>
     Public Shared Sub thumbButtonPlayPause_Click(sender As Object, e As ThumbnailButtonClickedEventArgs)
-        My.Forms.main_form.ToolStripButton1_Click(My.Forms.main_form, e)
+        My.Forms.main_form.ToolStripButtonPlayPause_Click(My.Forms.main_form, e)
     End Sub
 
     Public Shared Sub thumbButtonPrev_Click(sender As Object, e As ThumbnailButtonClickedEventArgs)
@@ -179,7 +179,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub ToolStripMenuItemdel_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemdel.Click
+    Private Sub ToolStripMenuItemDeleteContext_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemDeleteContext.Click
         ToolStripMenuItemDelete_Click(Me, e)
     End Sub
 
@@ -256,7 +256,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub Panel1_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles Panel1.MouseMove
+    Private Sub Playlist_Grip_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles Playlist_Grip.MouseMove
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Dim i As Integer = Playlist_Panel.Left
             Dim w As Integer = Playlist_Panel.Width
@@ -274,7 +274,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub OtherGIFFiles_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Playlist_Names.DragDrop
+    Private Sub Playlist_Names_DragDrop(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Playlist_Names.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) = True Then
 
             For Each FilePath As String In CType(e.Data.GetData(DataFormats.FileDrop), String())
@@ -297,7 +297,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub OtherGIFFiles_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Playlist_Names.DragEnter
+    Private Sub Playlist_Names_DragEnter(sender As Object, e As System.Windows.Forms.DragEventArgs) Handles Playlist_Names.DragEnter
         ' Effect starts as None and becomes Copy only if at least one dropped path is a folder or
         ' a ".gif" file, in any case.
         e.Effect = DragDropEffects.None

@@ -27,7 +27,7 @@ Partial Public Class main_form
         Return croot
     End Function
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub main_form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The form stays hidden until every setting has been applied, and Show is called near the
         ' end.
         Me.Hide()
@@ -211,7 +211,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub main_form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Settings are written only when no preload is in progress; otherwise the form closes
         ' without saving and the frame timer is left as is.
         If Not Preloading Then
@@ -501,7 +501,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub fullscreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonZoomFit.Click
+    Private Sub Zoom_fit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonZoomFit.Click
         If gif Is Nothing Then
         Else
             UseCustomDrawPoint = False
@@ -525,7 +525,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub Form1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
+    Private Sub main_form_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim s() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
             ' Only a single dropped file is taken, and it must not be a folder and must end in
@@ -542,7 +542,7 @@ Partial Public Class main_form
 
     End Sub
 
-    Private Sub Form1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
+    Private Sub main_form_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
         ' This applies the same test as DragDrop, so the drop cursor appears only for what
         ' DragDrop will open; the two must stay matched.
         e.Effect = DragDropEffects.None
@@ -562,7 +562,7 @@ Partial Public Class main_form
         My.Forms.About.ShowDialog()
     End Sub
 
-    Private Sub Form1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub main_form_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.Control = True And e.KeyCode = Keys.O Then Me.ToolStripButtonOpen_Click(Me, e)
         If e.Control = True And e.KeyCode = Keys.L Then Me.ToolStripMenuItemPlaylist_Click(Me, e)
         If e.KeyCode = Keys.Apps Then RightClickContextMenu.Show(PictureBox1, New Point(64, 64))
@@ -603,11 +603,11 @@ Partial Public Class main_form
         LabelUpdates.Visible = True
 
         ' The web request runs off the UI thread. ShowMessage and ThreadEnded marshal back to it.
-        SearchUpdatesThread = New Threading.Thread(AddressOf SearchUpdatesThread1)
+        SearchUpdatesThread = New Threading.Thread(AddressOf SearchUpdates)
         SearchUpdatesThread.Start()
     End Sub
 
-    Private Sub SearchUpdatesThread1()
+    Private Sub SearchUpdates()
         Try
             Dim HtmlCode As System.IO.Stream = CType(System.Net.WebRequest.Create("http://www.updates.example/updates/update.php?id=7gif&version=" & My.Application.Info.Version.Major & My.Application.Info.Version.Minor & My.Application.Info.Version.Build & My.Application.Info.Version.Revision), System.Net.HttpWebRequest).GetResponse.GetResponseStream
             Dim Reader As New System.IO.StreamReader(HtmlCode, System.Text.Encoding.UTF8)
@@ -651,15 +651,15 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub ToolStripSplitButton1_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripSplitButton1.ButtonClick
-        ToolStripSplitButton1.ShowDropDown()
+    Private Sub ToolStripSplitButtonTools_ButtonClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripSplitButtonTools.ButtonClick
+        ToolStripSplitButtonTools.ShowDropDown()
     End Sub
 
     Private Sub ImpostazioniToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImpostazioniToolStripMenuItem.Click
         JumpListCommand("-options")
     End Sub
 
-    Private Sub SToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SToolStripMenuItem.Click
+    Private Sub BackgroundColorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackgroundColorToolStripMenuItem.Click
         If ColorDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             PictureBox1.BackColor = ColorDialog1.Color
         End If

@@ -26,7 +26,7 @@ Partial Class main_form
     Friend WithEvents ToolStripMenuItemInfo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LabelUpdates As System.Windows.Forms.Label
     Friend WithEvents ToolStripMenuItemDelete As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItemdel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemDeleteContext As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Timer_language As System.Windows.Forms.Timer
     Friend WithEvents SlideshowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
@@ -36,7 +36,7 @@ Partial Class main_form
     Friend WithEvents ToolStripSplitButtonZoom As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents ToolStripButtonZoomPlus As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripButtonZoomMinus As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripButtonZoom100 As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripButtonZoomFit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripButtonPlaylist As System.Windows.Forms.ToolStripButton

@@ -212,7 +212,7 @@ Partial Public Class main_form
 
 #Region "MENU DEL PULSANTE DESTRO"
 
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
+    Private Sub main_form_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseDown
         'possibilità di muovere il form trascinandolo col mouse premendo il tasto sinistro del mouse
         If e.Button = Windows.Forms.MouseButtons.Left And Me.FormBorderStyle = FormBorderStyle.Sizable Then
             Me.Capture = False
@@ -278,11 +278,11 @@ Partial Public Class main_form
     ''' Items that need a loaded image are disabled while gif is Nothing and enabled again once one
     ''' is loaded.
     ''' </summary>
-    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles RightClickContextMenu.Opening
+    Private Sub RightClickContextMenu_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles RightClickContextMenu.Opening
         If gif Is Nothing Then
             CloseToolStripMenuItem.Enabled = False
             ViewInFullScreenModeToolStripMenuItem.Enabled = False
-            ToolStripMenuItemdel.Enabled = False
+            ToolStripMenuItemDeleteContext.Enabled = False
             ToolStripMenuItemInfo.Enabled = False
             AnimationOptionsToolStripMenuItem.Enabled = False
             ToolStripMenuItemZoom.Enabled = False
@@ -290,7 +290,7 @@ Partial Public Class main_form
             CloseToolStripMenuItem.Enabled = True
             ViewInFullScreenModeToolStripMenuItem.Enabled = True
             ToolStripMenuItemInfo.Enabled = True
-            ToolStripMenuItemdel.Enabled = True
+            ToolStripMenuItemDeleteContext.Enabled = True
             ToolStripMenuItemZoom.Enabled = True
         End If
     End Sub
@@ -491,7 +491,7 @@ esci:
         SalvaFotogrammaAttualeToolStripMenuItem.Enabled = False
         StampaFotogrammaToolStripMenuItem.Enabled = False
         ProprietàFileGIFToolStripMenuItem.Enabled = False
-        ToolStripMenuItemdel.Enabled = False
+        ToolStripMenuItemDeleteContext.Enabled = False
         ToolStripMenuItemDelete.Enabled = False
         ViewInFullScreenToolStripMenuItem.Enabled = False
         ToolStripMenuItemInfo.Enabled = False
@@ -520,7 +520,7 @@ esci:
 #Region "AMMINISTRAZIONE"
 
     Private Sub ChangeBackgroundColorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeBackgroundColorToolStripMenuItem.Click
-        SToolStripMenuItem_Click(Me, e)
+        BackgroundColorToolStripMenuItem_Click(Me, e)
     End Sub
 
     Private Sub ViewInFullScreenModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewInFullScreenModeToolStripMenuItem.Click
@@ -553,11 +553,11 @@ esci:
         IndietroVeloceToolStripMenuItem_Click(Me, e)
     End Sub
 
-    Private Sub ZoomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomPlusToolStripMenuItem.Click
+    Private Sub ZoomPlusToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomPlusToolStripMenuItem.Click
         Zoom_plus_Click(Me, e)
     End Sub
 
-    Private Sub ZoomToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomMinusToolStripMenuItem.Click
+    Private Sub ZoomMinusToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomMinusToolStripMenuItem.Click
         Zoom_min_Click(Me, e)
     End Sub
 
@@ -566,10 +566,10 @@ esci:
     End Sub
 
     Private Sub FitToWindowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FitToWindowToolStripMenuItem.Click
-        fullscreen_Click(Me, e)
+        Zoom_fit_Click(Me, e)
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemHidetoolbarContext.Click
+    Private Sub ToolStripMenuItemHidetoolbarContext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemHidetoolbarContext.Click
         ToolStripMenuItemHidetoolbar_Click(Me, e)
     End Sub
 
@@ -615,7 +615,7 @@ esci:
     ''' With the option on, playback pauses when the window loses focus. It does not resume on its
     ''' own when focus returns.
     ''' </summary>
-    Private Sub Form1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.LostFocus
+    Private Sub main_form_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.LostFocus
         If PauseOnLostFocus = True AndAlso IsPlaying = True Then
             Pausa()
         End If
@@ -658,7 +658,7 @@ esci:
             ' The label is shown before the check starts. The update search then runs on its own
             ' thread so the window stays responsive.
             My.Forms.main_form.LabelUpdates.Visible = True
-            My.Forms.main_form.SearchUpdatesThread = New System.Threading.Thread(AddressOf My.Forms.main_form.SearchUpdatesThread1)
+            My.Forms.main_form.SearchUpdatesThread = New System.Threading.Thread(AddressOf My.Forms.main_form.SearchUpdates)
             My.Forms.main_form.SearchUpdatesThread.Start()
         End If
     End Sub

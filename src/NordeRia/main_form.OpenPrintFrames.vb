@@ -56,7 +56,7 @@ Partial Public Class main_form
                 main_form.SalvaFotogrammaAttualeToolStripMenuItem.Enabled = False
                 main_form.StampaFotogrammaToolStripMenuItem.Enabled = False
                 main_form.ProprietàFileGIFToolStripMenuItem.Enabled = False
-                main_form.ToolStripMenuItemdel.Enabled = False
+                main_form.ToolStripMenuItemDeleteContext.Enabled = False
                 main_form.ToolStripMenuItemDelete.Enabled = False
                 main_form.ViewInFullScreenToolStripMenuItem.Enabled = False
                 main_form.Playlist_buttons()
@@ -97,7 +97,7 @@ Partial Public Class main_form
             main_form.SalvaFotogrammaAttualeToolStripMenuItem.Enabled = True
             main_form.StampaFotogrammaToolStripMenuItem.Enabled = True
             main_form.ProprietàFileGIFToolStripMenuItem.Enabled = True
-            main_form.ToolStripMenuItemdel.Enabled = True
+            main_form.ToolStripMenuItemDeleteContext.Enabled = True
             main_form.ToolStripMenuItemDelete.Enabled = True
             main_form.ViewInFullScreenToolStripMenuItem.Enabled = True
 
@@ -350,7 +350,7 @@ Partial Public Class main_form
                 main_form.SalvaFotogrammaAttualeToolStripMenuItem.Enabled = False
                 main_form.StampaFotogrammaToolStripMenuItem.Enabled = False
                 main_form.ProprietàFileGIFToolStripMenuItem.Enabled = False
-                main_form.ToolStripMenuItemdel.Enabled = False
+                main_form.ToolStripMenuItemDeleteContext.Enabled = False
                 main_form.ToolStripMenuItemDelete.Enabled = False
                 main_form.ViewInFullScreenToolStripMenuItem.Enabled = False
                 main_form.Playlist_buttons()
@@ -367,7 +367,7 @@ Partial Public Class main_form
             End Try
         End If
     End Sub
-    Private Sub Form1_MouseWheel(ByVal sender As [Object], ByVal e As MouseEventArgs) Handles Me.MouseWheel
+    Private Sub main_form_MouseWheel(ByVal sender As [Object], ByVal e As MouseEventArgs) Handles Me.MouseWheel
         If gif IsNot Nothing Then
 
             ' Each wheel event is one zoom step, whatever the size of Delta.
@@ -385,7 +385,7 @@ Partial Public Class main_form
 
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPlayPause.Click
+    Private Sub ToolStripButtonPlayPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButtonPlayPause.Click
 
         If IsPlaying Then
             Pausa()
@@ -425,7 +425,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub main_form_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         If Me.WindowState = FormWindowState.Maximized Then
             Me.ToolBar.ShowItemToolTips = False
@@ -527,7 +527,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub PrintDocument1_PrintPage_1(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' The page gets the image's currently selected frame at its native size, at the page
         ' origin, whatever the on-screen zoom.
         e.Graphics.DrawImage(gif, 0, 0, gif.Width, gif.Height)
@@ -542,7 +542,7 @@ Partial Public Class main_form
 
     End Sub
 
-    Private Sub ToolStripButton4_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripSplitButtonAnimOptions.ButtonClick
+    Private Sub ToolStripSplitButtonAnimOptions_ButtonClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripSplitButtonAnimOptions.ButtonClick
         ToolStripSplitButtonAnimOptions.ShowDropDown()
     End Sub
 

@@ -123,7 +123,7 @@ Partial Public Class main_form
         ' the form's handler instead.
         Dim he As HandledMouseEventArgs = DirectCast(e, HandledMouseEventArgs)
         he.Handled = True
-        Form1_MouseWheel(sender, e)
+        main_form_MouseWheel(sender, e)
     End Sub
 
     Private Sub Playlist_Names_DrawItem(ByVal sender As Object, ByVal e As DrawItemEventArgs) Handles Playlist_Names.DrawItem

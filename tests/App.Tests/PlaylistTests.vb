@@ -29,7 +29,7 @@ Public Class PlaylistTests
             f.ToolStripMenuItemPlaylist.PerformClick()
             Assert.True(f.Playlist_Panel.Visible)
             Dim right = f.Playlist_Panel.Right
-            Ui.Call_(f.Panel1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, -30, 10, 0))
+            Ui.Call_(f.Playlist_Grip, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, -30, 10, 0))
             Assert.Equal(230, f.Playlist_Panel.Width)
             Assert.Equal(right, f.Playlist_Panel.Right)
             Ui.CloseForm(f)
