@@ -39,7 +39,7 @@ Partial Public Class main_form
     Friend WithEvents ToolStripMenuItemHidetoolbar As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemInfo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItemDelete As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItemdel As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemDeleteContext As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SlideshowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SlideshowToolStripMenu As System.Windows.Forms.ToolStripMenuItem
 
@@ -281,7 +281,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub main_form_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         If e.Button = Windows.Forms.MouseButtons.Left And Me.FormBorderStyle = Windows.Forms.FormBorderStyle.Sizable Then
             Me.Capture = False
             ' &HA1 is WM_NCLBUTTONDOWN and 2 is HTCAPTION. With mouse capture released, the
@@ -342,7 +342,7 @@ Partial Public Class main_form
             CloseToolStripMenuItem.Enabled = False
             ViewInFullScreenModeToolStripMenuItem.Enabled = False
             SlideshowToolStripMenu.Enabled = False
-            ToolStripMenuItemdel.Enabled = False
+            ToolStripMenuItemDeleteContext.Enabled = False
             ToolStripMenuItemInfo.Enabled = False
             AnimationOptionsToolStripMenuItem.Enabled = False
             ToolStripMenuItemZoom.Enabled = False
@@ -350,7 +350,7 @@ Partial Public Class main_form
             CloseToolStripMenuItem.Enabled = True
             ViewInFullScreenModeToolStripMenuItem.Enabled = True
             ToolStripMenuItemInfo.Enabled = True
-            ToolStripMenuItemdel.Enabled = True
+            ToolStripMenuItemDeleteContext.Enabled = True
             ToolStripMenuItemZoom.Enabled = True
             ' The two items disabled above without an image follow the rules OpenGIF uses.
             SlideshowToolStripMenu.Enabled = OtherGIFFiles.Items.Count > 1
@@ -504,7 +504,7 @@ esci:
         SalvaFotogrammaAttualeToolStripMenuItem.Enabled = False
         StampaFotogrammaToolStripMenuItem.Enabled = False
         ProprietàFileGIFToolStripMenuItem.Enabled = False
-        ToolStripMenuItemdel.Enabled = False
+        ToolStripMenuItemDeleteContext.Enabled = False
         ToolStripMenuItemDelete.Enabled = False
         ViewInFullScreenToolStripMenuItem.Enabled = False
         SlideshowToolStripMenuItem.Enabled = False
@@ -516,11 +516,11 @@ esci:
     End Sub
 
     Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ToolStripButton2_Click(Me, e)
+        ToolStripButtonOpen_Click(Me, e)
     End Sub
 
     Private Sub ChangeBackgroundColorToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        SToolStripMenuItem_Click(Me, e)
+        BackgroundColorToolStripMenuItem_Click(Me, e)
     End Sub
 
     Private Sub ViewInFullScreenModeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -551,11 +551,11 @@ esci:
         IndietroVeloceToolStripMenuItem_Click(Me, e)
     End Sub
 
-    Private Sub ZoomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomPlusToolStripMenuItem.Click
+    Private Sub ZoomPlusToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomPlusToolStripMenuItem.Click
         Zoom_plus_Click(Me, e)
     End Sub
 
-    Private Sub ZoomToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomMinusToolStripMenuItem.Click
+    Private Sub ZoomMinusToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ZoomMinusToolStripMenuItem.Click
         Zoom_min_Click(Me, e)
     End Sub
 
@@ -567,7 +567,7 @@ esci:
         fullscreen_Click(Me, e)
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemHidetoolbarContext.Click
+    Private Sub ToolStripMenuItemHidetoolbarContext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItemHidetoolbarContext.Click
         ToolStripMenuItemHidetoolbar_Click(Me, e)
     End Sub
     Private Sub ToolStripMenuItemHidetoolbar_Click(ByVal sender As Object, ByVal e As EventArgs)
@@ -604,7 +604,7 @@ esci:
         End If
     End Sub
 
-    Private Sub Form1_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub main_form_LostFocus(ByVal sender As Object, ByVal e As EventArgs)
         ' This pauses only when the animation is playing, so losing focus leaves a paused
         ' animation as it is.
         If PauseOnLostFocus Then
@@ -619,7 +619,7 @@ esci:
     ''' With PauseOnLostFocus on, regaining focus starts playback again only if losing focus
     ''' paused it.
     ''' </summary>
-    Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub main_form_GotFocus(ByVal sender As Object, ByVal e As EventArgs)
         If PauseOnLostFocus Then
             If PausedOnLostFocus Then
                 PausedOnLostFocus = False

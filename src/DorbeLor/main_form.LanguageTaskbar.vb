@@ -73,7 +73,7 @@ Partial Public Class main_form
             main_form.ToolStripMenuItemHidetoolbar.Text = LanguageManager.GetLanguageString(119)
         End If
         main_form.ExitToolStripMenuItem.Text = LanguageManager.GetLanguageString(120)
-        main_form.ToolStripSplitButton1.Text = LanguageManager.GetLanguageString(121)
+        main_form.ToolStripSplitButtonTools.Text = LanguageManager.GetLanguageString(121)
 
         ' A border style of None is what marks the window as full screen here.
         If main_form.FormBorderStyle = FormBorderStyle.None Then
@@ -98,9 +98,9 @@ Partial Public Class main_form
 
         main_form.ProprietàFileGIFToolStripMenuItem.Text = LanguageManager.GetLanguageString(130)
         main_form.ToolStripMenuItemDelete.Text = LanguageManager.GetLanguageString(224)
-        main_form.ToolStripMenuItemdel.Text = LanguageManager.GetLanguageString(224)
+        main_form.ToolStripMenuItemDeleteContext.Text = LanguageManager.GetLanguageString(224)
         main_form.ToolStripMenuItemInfo.Text = LanguageManager.GetLanguageString(130)
-        main_form.SToolStripMenuItem.Text = LanguageManager.GetLanguageString(131)
+        main_form.BackgroundColorToolStripMenuItem.Text = LanguageManager.GetLanguageString(131)
         main_form.ChangeBackgroundColorToolStripMenuItem.Text = LanguageManager.GetLanguageString(131)
         main_form.CercaAggiornamentiOnlineToolStripMenuItem.Text = LanguageManager.GetLanguageString(132)
         main_form.ImpostazioniToolStripMenuItem.Text = LanguageManager.GetLanguageString(133)
@@ -115,7 +115,7 @@ Partial Public Class main_form
     ''' default form instance, passing the thumbnail event arguments through.
     ''' </summary>
     Public Shared Sub thumbButtonPlayPause_Click(sender As Object, e As Microsoft.WindowsAPICodePack.Taskbar.ThumbnailButtonClickedEventArgs)
-        main_form.ToolStripButton1_Click(main_form, e)
+        main_form.ToolStripButtonPlayPause_Click(main_form, e)
     End Sub
     Public Shared Sub thumbButtonPrev_Click(sender As Object, e As Microsoft.WindowsAPICodePack.Taskbar.ThumbnailButtonClickedEventArgs)
         main_form.Prev_file_Click(main_form, e)
@@ -157,7 +157,7 @@ Partial Public Class main_form
     ''' <summary>
     ''' The second delete item shares the single delete path.
     ''' </summary>
-    Private Sub ToolStripMenuItemdel_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItemDeleteContext_Click(sender As Object, e As EventArgs)
         ToolStripMenuItemDelete_Click(Me, e)
     End Sub
     ''' <summary>

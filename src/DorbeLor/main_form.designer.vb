@@ -33,7 +33,7 @@ Partial Class main_form
         Me.ToolStripButtonNext_file = New System.Windows.Forms.ToolStripButton()
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripButtonOpen = New System.Windows.Forms.ToolStripButton()
-        Me.ToolStripSplitButton1 = New System.Windows.Forms.ToolStripSplitButton()
+        Me.ToolStripSplitButtonTools = New System.Windows.Forms.ToolStripSplitButton()
         Me.SalvaFotogrammaAttualeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveCurrentFrameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SaveAllFramesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -46,7 +46,7 @@ Partial Class main_form
         Me.ToolStripSeparator14 = New System.Windows.Forms.ToolStripSeparator()
         Me.ToolStripMenuItemHidetoolbar = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStriptopmost = New System.Windows.Forms.ToolStripMenuItem()
-        Me.SToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BackgroundColorToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator()
         Me.CercaAggiornamentiOnlineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImpostazioniToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -59,7 +59,7 @@ Partial Class main_form
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.OpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.CloseToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItemdel = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItemDeleteContext = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItemInfo = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripSeparator15 = New System.Windows.Forms.ToolStripSeparator()
         Me.AnimationOptionsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -108,7 +108,7 @@ Partial Class main_form
         Me.ToolBar.CanOverflow = False
         Me.ToolBar.Dock = System.Windows.Forms.DockStyle.None
         Me.ToolBar.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonPlayPause, Me.ToolStripButtonStop, Me.ToolStripButtonAnimOptions, Me.ToolStripSeparator2, Me.ToolStripButtonZoomMinus, Me.ToolStripButtonZoomPlus, Me.ToolStripButtonZoom100, Me.ToolStripButtonZoomFit, Me.ToolStripSeparator1, Me.ToolStripButtonPrev_file, Me.ToolStripButtonNext_file, Me.ToolStripSeparator3, Me.ToolStripButtonOpen, Me.ToolStripSplitButton1})
+        Me.ToolBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButtonPlayPause, Me.ToolStripButtonStop, Me.ToolStripButtonAnimOptions, Me.ToolStripSeparator2, Me.ToolStripButtonZoomMinus, Me.ToolStripButtonZoomPlus, Me.ToolStripButtonZoom100, Me.ToolStripButtonZoomFit, Me.ToolStripSeparator1, Me.ToolStripButtonPrev_file, Me.ToolStripButtonNext_file, Me.ToolStripSeparator3, Me.ToolStripButtonOpen, Me.ToolStripSplitButtonTools})
         Me.ToolBar.Location = New System.Drawing.Point(100, 306)
         Me.ToolBar.Name = "ToolBar"
         Me.ToolBar.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
@@ -265,14 +265,14 @@ Partial Class main_form
         Me.ToolStripButtonOpen.Name = "ToolStripButtonOpen"
         Me.ToolStripButtonOpen.Size = New System.Drawing.Size(23, 22)
         '
-        'ToolStripSplitButton1
+        'ToolStripSplitButtonTools
         '
-        Me.ToolStripSplitButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.ToolStripSplitButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SalvaFotogrammaAttualeToolStripMenuItem, Me.ToolStripMenuItemDelete, Me.StampaFotogrammaToolStripMenuItem, Me.ProprietàFileGIFToolStripMenuItem, Me.ToolStripSeparator6, Me.SlideshowToolStripMenuItem, Me.ViewInFullScreenToolStripMenuItem, Me.ToolStripSeparator14, Me.ToolStripMenuItemHidetoolbar, Me.ToolStriptopmost, Me.SToolStripMenuItem, Me.ToolStripSeparator7, Me.CercaAggiornamentiOnlineToolStripMenuItem, Me.ImpostazioniToolStripMenuItem, Me.InformazioniSuToolStripMenuItem})
-        Me.ToolStripSplitButton1.Image = My.Resources.Resources.options
-        Me.ToolStripSplitButton1.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.ToolStripSplitButton1.Name = "ToolStripSplitButton1"
-        Me.ToolStripSplitButton1.Size = New System.Drawing.Size(32, 22)
+        Me.ToolStripSplitButtonTools.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ToolStripSplitButtonTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SalvaFotogrammaAttualeToolStripMenuItem, Me.ToolStripMenuItemDelete, Me.StampaFotogrammaToolStripMenuItem, Me.ProprietàFileGIFToolStripMenuItem, Me.ToolStripSeparator6, Me.SlideshowToolStripMenuItem, Me.ViewInFullScreenToolStripMenuItem, Me.ToolStripSeparator14, Me.ToolStripMenuItemHidetoolbar, Me.ToolStriptopmost, Me.BackgroundColorToolStripMenuItem, Me.ToolStripSeparator7, Me.CercaAggiornamentiOnlineToolStripMenuItem, Me.ImpostazioniToolStripMenuItem, Me.InformazioniSuToolStripMenuItem})
+        Me.ToolStripSplitButtonTools.Image = My.Resources.Resources.options
+        Me.ToolStripSplitButtonTools.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripSplitButtonTools.Name = "ToolStripSplitButtonTools"
+        Me.ToolStripSplitButtonTools.Size = New System.Drawing.Size(32, 22)
         '
         'SalvaFotogrammaAttualeToolStripMenuItem
         '
@@ -362,12 +362,12 @@ Partial Class main_form
         Me.ToolStriptopmost.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.T), System.Windows.Forms.Keys)
         Me.ToolStriptopmost.Size = New System.Drawing.Size(152, 22)
         '
-        'SToolStripMenuItem
+        'BackgroundColorToolStripMenuItem
         '
-        Me.SToolStripMenuItem.Image = My.Resources.Resources.background_color
-        Me.SToolStripMenuItem.Name = "SToolStripMenuItem"
-        Me.SToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.B), System.Windows.Forms.Keys)
-        Me.SToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.BackgroundColorToolStripMenuItem.Image = My.Resources.Resources.background_color
+        Me.BackgroundColorToolStripMenuItem.Name = "BackgroundColorToolStripMenuItem"
+        Me.BackgroundColorToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.B), System.Windows.Forms.Keys)
+        Me.BackgroundColorToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         '
         'ToolStripSeparator7
         '
@@ -435,7 +435,7 @@ Partial Class main_form
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem, Me.CloseToolStripMenuItem, Me.ToolStripMenuItemdel, Me.ToolStripMenuItemInfo, Me.ToolStripSeparator15, Me.AnimationOptionsToolStripMenuItem, Me.ToolStripMenuItemZoom, Me.ToolStripSeparator12, Me.SlideshowToolStripMenu, Me.ViewInFullScreenModeToolStripMenuItem, Me.ToolStripSeparator13, Me.ToolStripMenuItemHidetoolbarContext, Me.WindowAlwaysOnTopToolStripMenuItem, Me.ChangeBackgroundColorToolStripMenuItem, Me.ToolStripSeparator11, Me.ExitToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem, Me.CloseToolStripMenuItem, Me.ToolStripMenuItemDeleteContext, Me.ToolStripMenuItemInfo, Me.ToolStripSeparator15, Me.AnimationOptionsToolStripMenuItem, Me.ToolStripMenuItemZoom, Me.ToolStripSeparator12, Me.SlideshowToolStripMenu, Me.ViewInFullScreenModeToolStripMenuItem, Me.ToolStripSeparator13, Me.ToolStripMenuItemHidetoolbarContext, Me.WindowAlwaysOnTopToolStripMenuItem, Me.ChangeBackgroundColorToolStripMenuItem, Me.ToolStripSeparator11, Me.ExitToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(153, 314)
@@ -455,12 +455,12 @@ Partial Class main_form
         Me.CloseToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
         Me.CloseToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
         '
-        'ToolStripMenuItemdel
+        'ToolStripMenuItemDeleteContext
         '
-        Me.ToolStripMenuItemdel.Image = My.Resources.Resources.delete
-        Me.ToolStripMenuItemdel.Name = "ToolStripMenuItemdel"
-        Me.ToolStripMenuItemdel.ShortcutKeys = System.Windows.Forms.Keys.Delete
-        Me.ToolStripMenuItemdel.Size = New System.Drawing.Size(152, 22)
+        Me.ToolStripMenuItemDeleteContext.Image = My.Resources.Resources.delete
+        Me.ToolStripMenuItemDeleteContext.Name = "ToolStripMenuItemDeleteContext"
+        Me.ToolStripMenuItemDeleteContext.ShortcutKeys = System.Windows.Forms.Keys.Delete
+        Me.ToolStripMenuItemDeleteContext.Size = New System.Drawing.Size(152, 22)
         '
         'ToolStripMenuItemInfo
         '

@@ -11,7 +11,7 @@ Partial Public Class main_form
     ''' Asks the update service whether a newer version exists and offers to open the returned
     ''' address.
     ''' </summary>
-    Private Sub SearchUpdatesThread1()
+    Private Sub SearchUpdates()
         Try
             Dim url As String
 
@@ -84,8 +84,8 @@ Partial Public Class main_form
     ''' <summary>
     ''' Clicking the button face opens the drop-down too, so the whole button acts as a menu.
     ''' </summary>
-    Private Sub ToolStripSplitButton1_ButtonClick(sender As Object, e As EventArgs) Handles ToolStripSplitButton1.ButtonClick
-        ToolStripSplitButton1.ShowDropDown()
+    Private Sub ToolStripSplitButtonTools_ButtonClick(sender As Object, e As EventArgs) Handles ToolStripSplitButtonTools.ButtonClick
+        ToolStripSplitButtonTools.ShowDropDown()
     End Sub
 
     Private Sub ImpostazioniToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImpostazioniToolStripMenuItem.Click
@@ -93,7 +93,7 @@ Partial Public Class main_form
     End Sub
 
 
-    Private Sub SToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SToolStripMenuItem.Click
+    Private Sub BackgroundColorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BackgroundColorToolStripMenuItem.Click
         If ColorDialog1.ShowDialog = DialogResult.OK Then
             PictureBox1.BackColor = ColorDialog1.Color
         End If
@@ -145,7 +145,7 @@ Partial Public Class main_form
         IsPlaying = False
     End Sub
 
-    Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButtonOpen.Click
+    Private Sub ToolStripButtonOpen_Click(sender As Object, e As EventArgs) Handles ToolStripButtonOpen.Click
 
         Application.DoEvents()
 
@@ -207,7 +207,7 @@ Partial Public Class main_form
             main_form.SalvaFotogrammaAttualeToolStripMenuItem.Enabled = False
             main_form.StampaFotogrammaToolStripMenuItem.Enabled = False
             main_form.ProprietàFileGIFToolStripMenuItem.Enabled = False
-            main_form.ToolStripMenuItemdel.Enabled = False
+            main_form.ToolStripMenuItemDeleteContext.Enabled = False
             main_form.ToolStripMenuItemDelete.Enabled = False
             main_form.ViewInFullScreenToolStripMenuItem.Enabled = False
             main_form.SlideshowToolStripMenuItem.Enabled = False
@@ -235,7 +235,7 @@ Partial Public Class main_form
             main_form.SalvaFotogrammaAttualeToolStripMenuItem.Enabled = True
             main_form.StampaFotogrammaToolStripMenuItem.Enabled = True
             main_form.ProprietàFileGIFToolStripMenuItem.Enabled = True
-            main_form.ToolStripMenuItemdel.Enabled = True
+            main_form.ToolStripMenuItemDeleteContext.Enabled = True
             main_form.ToolStripMenuItemDelete.Enabled = True
             main_form.ViewInFullScreenToolStripMenuItem.Enabled = True
             main_form.ToolStripMenuItemInfo.Enabled = True
@@ -451,7 +451,7 @@ Partial Public Class main_form
                 main_form.SalvaFotogrammaAttualeToolStripMenuItem.Enabled = False
                 main_form.StampaFotogrammaToolStripMenuItem.Enabled = False
                 main_form.ProprietàFileGIFToolStripMenuItem.Enabled = False
-                main_form.ToolStripMenuItemdel.Enabled = False
+                main_form.ToolStripMenuItemDeleteContext.Enabled = False
                 main_form.ToolStripMenuItemDelete.Enabled = False
                 main_form.ViewInFullScreenToolStripMenuItem.Enabled = False
                 main_form.SlideshowToolStripMenuItem.Enabled = False
@@ -466,7 +466,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub Form1_MouseWheel(sender As Object, e As MouseEventArgs)
+    Private Sub main_form_MouseWheel(sender As Object, e As MouseEventArgs)
         If gif Is Nothing Then
             Exit Sub
         End If
@@ -481,7 +481,7 @@ Partial Public Class main_form
 
     End Sub
 
-    Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButtonPlayPause.Click
+    Private Sub ToolStripButtonPlayPause_Click(sender As Object, e As EventArgs) Handles ToolStripButtonPlayPause.Click
 
         ' Toggles on Timer1.Enabled rather than IsPlaying.
         If Timer1.Enabled = True Then
@@ -533,7 +533,7 @@ Partial Public Class main_form
         End If
     End Sub
 
-    Private Sub PrintDocument1_PrintPage_1(sender As Object, e As Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+    Private Sub PrintDocument1_PrintPage(sender As Object, e As Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' Draws the current frame at its pixel size from the page origin. The print Graphics
         ' defaults to hundredths of an inch, so a 200-pixel-wide image prints about 2 inches wide.
         e.Graphics.DrawImage(gif, 0, 0, gif.Width, gif.Height)
@@ -545,7 +545,7 @@ Partial Public Class main_form
         ZoomLabelTimer.Enabled = False
     End Sub
 
-    Private Sub ToolStripButton4_ButtonClick(sender As Object, e As EventArgs) Handles ToolStripButtonAnimOptions.ButtonClick
+    Private Sub ToolStripButtonAnimOptions_ButtonClick(sender As Object, e As EventArgs) Handles ToolStripButtonAnimOptions.ButtonClick
         ToolStripButtonAnimOptions.ShowDropDown()
     End Sub
 

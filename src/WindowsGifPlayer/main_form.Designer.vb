@@ -32,7 +32,7 @@ Partial Class main_form
         Me.Next_file = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
         Me.ToolStripButton2 = New System.Windows.Forms.ToolStripButton
-        Me.ToolStripSplitButton1 = New System.Windows.Forms.ToolStripSplitButton
+        Me.ToolStripSplitButtonTools = New System.Windows.Forms.ToolStripSplitButton
         Me.SalvaFotogrammaAttualeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SaveCurrentFrameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SaveAllFramesToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -42,7 +42,7 @@ Partial Class main_form
         Me.ViewInFullScreenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripMenuItemHidetoolbar = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStriptopmost = New System.Windows.Forms.ToolStripMenuItem
-        Me.SToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.BackgroundColorToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator
         Me.CercaAggiornamentiOnlineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ImpostazioniToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
@@ -102,7 +102,7 @@ Partial Class main_form
         Me.ToolBar.CanOverflow = False
         Me.ToolBar.Dock = System.Windows.Forms.DockStyle.None
         Me.ToolBar.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripButton3, Me.ToolStripButton4, Me.ToolStripSeparator2, Me.ToolStripButton5, Me.ToolStripButton6, Me.ToolStripButton7, Me.ToolStripButton8, Me.ToolStripSeparator1, Me.Prev_file, Me.Next_file, Me.ToolStripSeparator3, Me.ToolStripButton2, Me.ToolStripSplitButton1})
+        Me.ToolBar.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripButton1, Me.ToolStripButton3, Me.ToolStripButton4, Me.ToolStripSeparator2, Me.ToolStripButton5, Me.ToolStripButton6, Me.ToolStripButton7, Me.ToolStripButton8, Me.ToolStripSeparator1, Me.Prev_file, Me.Next_file, Me.ToolStripSeparator3, Me.ToolStripButton2, Me.ToolStripSplitButtonTools})
         Me.ToolBar.Location = New System.Drawing.Point(121, 306)
         Me.ToolBar.Name = "ToolBar"
         Me.ToolBar.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
@@ -270,15 +270,15 @@ Partial Class main_form
         Me.ToolStripButton2.Size = New System.Drawing.Size(23, 22)
         Me.ToolStripButton2.Text = "Open"
         '
-        'ToolStripSplitButton1
+        'ToolStripSplitButtonTools
         '
-        Me.ToolStripSplitButton1.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.ToolStripSplitButton1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SalvaFotogrammaAttualeToolStripMenuItem, Me.StampaFotogrammaToolStripMenuItem, Me.ProprietàFileGIFToolStripMenuItem, Me.ToolStripSeparator6, Me.ViewInFullScreenToolStripMenuItem, Me.ToolStripMenuItemHidetoolbar, Me.ToolStriptopmost, Me.SToolStripMenuItem, Me.ToolStripSeparator7, Me.CercaAggiornamentiOnlineToolStripMenuItem, Me.ImpostazioniToolStripMenuItem, Me.InformazioniSuToolStripMenuItem})
-        Me.ToolStripSplitButton1.Image = My.Resources.Resources.options
-        Me.ToolStripSplitButton1.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.ToolStripSplitButton1.Name = "ToolStripSplitButton1"
-        Me.ToolStripSplitButton1.Size = New System.Drawing.Size(32, 22)
-        Me.ToolStripSplitButton1.Text = "Tools"
+        Me.ToolStripSplitButtonTools.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ToolStripSplitButtonTools.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SalvaFotogrammaAttualeToolStripMenuItem, Me.StampaFotogrammaToolStripMenuItem, Me.ProprietàFileGIFToolStripMenuItem, Me.ToolStripSeparator6, Me.ViewInFullScreenToolStripMenuItem, Me.ToolStripMenuItemHidetoolbar, Me.ToolStriptopmost, Me.BackgroundColorToolStripMenuItem, Me.ToolStripSeparator7, Me.CercaAggiornamentiOnlineToolStripMenuItem, Me.ImpostazioniToolStripMenuItem, Me.InformazioniSuToolStripMenuItem})
+        Me.ToolStripSplitButtonTools.Image = My.Resources.Resources.options
+        Me.ToolStripSplitButtonTools.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ToolStripSplitButtonTools.Name = "ToolStripSplitButtonTools"
+        Me.ToolStripSplitButtonTools.Size = New System.Drawing.Size(32, 22)
+        Me.ToolStripSplitButtonTools.Text = "Tools"
         '
         'SalvaFotogrammaAttualeToolStripMenuItem
         '
@@ -356,13 +356,13 @@ Partial Class main_form
         Me.ToolStriptopmost.Size = New System.Drawing.Size(253, 22)
         Me.ToolStriptopmost.Text = "Window always on top"
         '
-        'SToolStripMenuItem
+        'BackgroundColorToolStripMenuItem
         '
-        Me.SToolStripMenuItem.Image = My.Resources.Resources.background_color
-        Me.SToolStripMenuItem.Name = "SToolStripMenuItem"
-        Me.SToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.B), System.Windows.Forms.Keys)
-        Me.SToolStripMenuItem.Size = New System.Drawing.Size(253, 22)
-        Me.SToolStripMenuItem.Text = "Change background color"
+        Me.BackgroundColorToolStripMenuItem.Image = My.Resources.Resources.background_color
+        Me.BackgroundColorToolStripMenuItem.Name = "BackgroundColorToolStripMenuItem"
+        Me.BackgroundColorToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.B), System.Windows.Forms.Keys)
+        Me.BackgroundColorToolStripMenuItem.Size = New System.Drawing.Size(253, 22)
+        Me.BackgroundColorToolStripMenuItem.Text = "Change background color"
         '
         'ToolStripSeparator7
         '

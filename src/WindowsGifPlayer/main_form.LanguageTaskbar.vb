@@ -95,7 +95,7 @@ Partial Public Class main_form
                     .ToolStripMenuItemHidetoolbar.Text = "Hide toolbar"
                 End If
                 .ExitToolStripMenuItem.Text = "Exit"
-                .ToolStripSplitButton1.Text = "Tools"
+                .ToolStripSplitButtonTools.Text = "Tools"
                 ' A borderless form counts as full screen mode here, so the item offers the way
                 ' back to window mode.
                 If .FormBorderStyle = Windows.Forms.FormBorderStyle.None Then
@@ -119,7 +119,7 @@ Partial Public Class main_form
                 .SaveAllFramesToolStripMenuItem.Text = "Save all frames"
                 .StampaFotogrammaToolStripMenuItem.Text = "Print current frame"
                 .ProprietàFileGIFToolStripMenuItem.Text = "File properties.."
-                .SToolStripMenuItem.Text = "Change background color"
+                .BackgroundColorToolStripMenuItem.Text = "Change background color"
                 .ChangeBackgroundColorToolStripMenuItem.Text = "Change background color"
                 .CercaAggiornamentiOnlineToolStripMenuItem.Text = "Check for updates online"
                 .ImpostazioniToolStripMenuItem.Text = "Advanced settings"
@@ -160,7 +160,7 @@ Partial Public Class main_form
                 .ToolStripButton2.Text = "Apri"
                 .OpenToolStripMenuItem.Text = "Apri"
                 .CloseToolStripMenuItem.Text = "Chiudi"
-                .ToolStripSplitButton1.Text = "Strumenti"
+                .ToolStripSplitButtonTools.Text = "Strumenti"
                 .ExitToolStripMenuItem.Text = "Esci"
                 If HideToolbar Then
                     .ToolStripMenuItemHidetoolbarContext.Text = "Mostra barra degli strumenti"
@@ -188,7 +188,7 @@ Partial Public Class main_form
                 .SaveAllFramesToolStripMenuItem.Text = "Salva tutti i fotogrammi"
                 .StampaFotogrammaToolStripMenuItem.Text = "Stampa fotogramma attuale"
                 .ProprietàFileGIFToolStripMenuItem.Text = "Proprietà del file GIF.."
-                .SToolStripMenuItem.Text = "Cambia colore di sfondo"
+                .BackgroundColorToolStripMenuItem.Text = "Cambia colore di sfondo"
                 .ChangeBackgroundColorToolStripMenuItem.Text = "Cambia colore di sfondo"
                 .CercaAggiornamentiOnlineToolStripMenuItem.Text = "Cerca aggiornamenti online"
                 .ImpostazioniToolStripMenuItem.Text = "Impostazioni avanzate"
@@ -226,7 +226,7 @@ Partial Public Class main_form
                 .ToolStripButton2.Text = "Ouvrir"
                 .OpenToolStripMenuItem.Text = "Ouvrir"
                 .CloseToolStripMenuItem.Text = "Fermer"
-                .ToolStripSplitButton1.Text = "Outils"
+                .ToolStripSplitButtonTools.Text = "Outils"
                 .ExitToolStripMenuItem.Text = "Quitter"
                 If HideToolbar Then
                     .ToolStripMenuItemHidetoolbarContext.Text = "Visualiser la barre outils"
@@ -254,7 +254,7 @@ Partial Public Class main_form
                 .SaveAllFramesToolStripMenuItem.Text = "Enregistrer tous les photogrammes"
                 .StampaFotogrammaToolStripMenuItem.Text = "Imprimer photogramme actuel"
                 .ProprietàFileGIFToolStripMenuItem.Text = "Propriétés du fichier GIF.."
-                .SToolStripMenuItem.Text = "Changer la couleur du fond"
+                .BackgroundColorToolStripMenuItem.Text = "Changer la couleur du fond"
                 .ChangeBackgroundColorToolStripMenuItem.Text = "Changer la couleur du fond"
                 .CercaAggiornamentiOnlineToolStripMenuItem.Text = "Rechercher mises à jour en ligne"
                 .ImpostazioniToolStripMenuItem.Text = "Paramètres avancés"
@@ -292,7 +292,7 @@ Partial Public Class main_form
                 .ToolStripButton2.Text = "Abrir"
                 .OpenToolStripMenuItem.Text = "Abrir"
                 .CloseToolStripMenuItem.Text = "Cerrar"
-                .ToolStripSplitButton1.Text = "Herramientas"
+                .ToolStripSplitButtonTools.Text = "Herramientas"
                 .ExitToolStripMenuItem.Text = "Salir"
                 If HideToolbar Then
                     .ToolStripMenuItemHidetoolbarContext.Text = "Mostrar la barra de herramientas"
@@ -320,7 +320,7 @@ Partial Public Class main_form
                 .SaveAllFramesToolStripMenuItem.Text = "Guardar todos los fotogramas"
                 .StampaFotogrammaToolStripMenuItem.Text = "Imprimir fotograma actual"
                 .ProprietàFileGIFToolStripMenuItem.Text = "Propiedades del archivo GIF.."
-                .SToolStripMenuItem.Text = "Cambiar el color de fondo"
+                .BackgroundColorToolStripMenuItem.Text = "Cambiar el color de fondo"
                 .ChangeBackgroundColorToolStripMenuItem.Text = "Cambiar el color de fondo"
                 .CercaAggiornamentiOnlineToolStripMenuItem.Text = "Búsqueda de actualizaciones en la red"
                 .ImpostazioniToolStripMenuItem.Text = "Avanzados"

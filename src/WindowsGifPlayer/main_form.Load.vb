@@ -9,7 +9,7 @@ Namespace WindowsGifPlayer
 Partial Public Class main_form
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub main_form_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The form stays hidden until every setting has been applied, and Show is called near the
         ' end.
         Me.Hide() 'Main form invisible

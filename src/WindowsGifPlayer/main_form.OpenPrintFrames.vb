@@ -383,7 +383,7 @@ errore:
     ''' A negative delta zooms out and a positive one zooms in. This does nothing without a loaded
     ''' image.
     ''' </summary>
-    Private Sub Form1_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
+    Private Sub main_form_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
         If gif Is Nothing Then Exit Sub
         If e.Delta < 0 Then Zoom_min_Click(Me, e)
         If e.Delta > 0 Then Zoom_plus_Click(Me, e)
@@ -445,7 +445,7 @@ errore:
 
     End Sub
 
-    Private Sub PrintDocument1_PrintPage_1(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
+    Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         ' The image is drawn at its own pixel size at the page origin, on a single page.
         e.Graphics.DrawImage(gif, 0, 0, gif.Width, gif.Height)
         e.HasMorePages = False

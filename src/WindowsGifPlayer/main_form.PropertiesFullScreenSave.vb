@@ -269,7 +269,7 @@ Partial Public Class main_form
         End If
         ZoomLabelTimer.Enabled = True
     End Sub
-    Private Sub Form1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown
+    Private Sub main_form_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown
         ' Only Sizable counts as window mode. The full-screen toggle uses FormBorderStyle as its
         ' state flag, so dragging is off while full screen.
         If e.Button = Windows.Forms.MouseButtons.Left And Me.FormBorderStyle = Windows.Forms.FormBorderStyle.Sizable Then

@@ -201,7 +201,7 @@ esci:
 
 #Region "Menù 'Options'"
         Private Sub ChangeBackgroundColorToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ChangeBackgroundColorToolStripMenuItem.Click
-            SToolStripMenuItem_Click(Me, e)
+            BackgroundColorToolStripMenuItem_Click(Me, e)
         End Sub
 
         Private Sub ViewInFullScreenModeToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ViewInFullScreenModeToolStripMenuItem.Click
@@ -250,7 +250,7 @@ esci:
             fullscreen_Click(Me, e)
         End Sub
 
-        Private Sub ToolStripMenuItem1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemHidetoolbarContext.Click
+        Private Sub ToolStripMenuItemHidetoolbarContext_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemHidetoolbarContext.Click
             ToolStripMenuItemHidetoolbar_Click(Me, e)
         End Sub
 
@@ -356,7 +356,7 @@ esci:
 #End Region
 
 #Region "Various Events"
-        Private Sub Form1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
+        Private Sub main_form_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
             'Metto in pausa l'animazione se l'utente dà il focus ad un'altra finestra:
             If PauseOnLostFocus = True Then
                 ' Only a running animation is paused here, so a stopped one is left alone.
@@ -367,7 +367,7 @@ esci:
             End If
         End Sub
 
-        Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
+        Private Sub main_form_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.GotFocus
             'Avvio l'esecuzione dell'animazione se l'utente ritorna a dare il focus a Grip:
             If PauseOnLostFocus = True Then
                 ' Playback starts again only if losing focus paused it, not after the user's own

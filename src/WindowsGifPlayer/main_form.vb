@@ -50,7 +50,7 @@ Partial Public Class main_form
     ''' missing. Return values are ignored, so a failed write goes unnoticed.
     ''' </summary>
     Private Declare Auto Function WritePrivateProfileString Lib "kernel32" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub main_form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' While preloading, closing writes nothing at all, so the settings file keeps whatever it
         ' held before.
         If Preloading = True Then Exit Sub
