@@ -293,9 +293,8 @@ Partial Public Class main_form
     ''' </summary>
     Private Sub ShowGif()
         If PictureBox1.InvokeRequired Then
-            Dim d As New ShowGIFCallback(AddressOf ShowGif)
             Try
-                PictureBox1.Invoke(d)
+                PictureBox1.Invoke(New ShowGIFCallback(AddressOf ShowGif))
             Catch ex As Exception
 
             End Try
@@ -321,8 +320,7 @@ Partial Public Class main_form
             If CInt(gif.Width * Zoom) > PictureBox1.Width Or CInt(gif.Height * Zoom) > PictureBox1.Height Then
                 MouseStartPoint = New Point(e.X, e.Y)
                 PictureStartPoint = New Point(DrawPoint)
-                Dim CH As Icon = My.Resources.closed_hand
-                PictureBox1.Cursor = New Cursor(CH.Handle)
+                PictureBox1.Cursor = New Cursor(My.Resources.closed_hand.Handle)
             End If
         End If
     End Sub
@@ -396,7 +394,7 @@ Partial Public Class main_form
             ToolStripButtonPlayPause.Image = My.Resources.play
             ToolStripButtonPlayPause.Text = LanguageManager.GetLanguageString(101)
             If UseTaskToolBar Then
-                thumbButtonPlayPause.Icon = Icon.FromHandle(DirectCast(My.Resources.play, Bitmap).GetHicon)
+                thumbButtonPlayPause.Icon = Icon.FromHandle(My.Resources.play.GetHicon)
                 thumbButtonPlayPause.Tooltip = ToolStripButtonPlayPause.Text
             End If
             findex = 0
@@ -429,8 +427,7 @@ Partial Public Class main_form
                 End If
                 ' The cursor is chosen from the new zoom before Zoom itself changes.
                 If CInt(gif.Width * (Zoom - 0.1)) > PictureBox1.Width Or CInt(gif.Height * (Zoom - 0.1)) > PictureBox1.Height Then
-                    Dim open_hand As Icon = My.Resources.open_hand
-                    PictureBox1.Cursor = New Cursor(open_hand.Handle)
+                    PictureBox1.Cursor = New Cursor(My.Resources.open_hand.Handle)
                 Else
                     PictureBox1.Cursor = Cursors.Arrow
                 End If
@@ -463,8 +460,7 @@ Partial Public Class main_form
                     DrawPoint = New Point(drawX, drawY)
                 End If
                 If CInt(gif.Width * (Zoom + 0.1)) > PictureBox1.Width Or CInt(gif.Height * (Zoom + 0.1)) > PictureBox1.Height Then
-                    Dim open_hand As Icon = My.Resources.open_hand
-                    PictureBox1.Cursor = New Cursor(open_hand.Handle)
+                    PictureBox1.Cursor = New Cursor(My.Resources.open_hand.Handle)
                 Else
                     PictureBox1.Cursor = Cursors.Arrow
                 End If
@@ -609,7 +605,7 @@ Partial Public Class main_form
 
     Private Sub SearchUpdates()
         Try
-            Dim HtmlCode As System.IO.Stream = CType(System.Net.WebRequest.Create("http://www.updates.example/updates/update.php?id=7gif&version=" & My.Application.Info.Version.Major & My.Application.Info.Version.Minor & My.Application.Info.Version.Build & My.Application.Info.Version.Revision), System.Net.HttpWebRequest).GetResponse.GetResponseStream
+            Dim HtmlCode As System.IO.Stream = System.Net.WebRequest.Create("http://www.updates.example/updates/update.php?id=7gif&version=" & My.Application.Info.Version.Major & My.Application.Info.Version.Minor & My.Application.Info.Version.Build & My.Application.Info.Version.Revision).GetResponse.GetResponseStream
             Dim Reader As New System.IO.StreamReader(HtmlCode, System.Text.Encoding.UTF8)
             Dim HtmlCodeText As String = Reader.ReadToEnd()
             Reader.Close()
@@ -676,7 +672,7 @@ Partial Public Class main_form
             ToolStripButtonPlayPause.Image = My.Resources.pause
             ToolStripButtonPlayPause.Text = LanguageManager.GetLanguageString(115)
             If UseTaskToolBar Then
-                thumbButtonPlayPause.Icon = Icon.FromHandle(DirectCast(My.Resources.pause, Bitmap).GetHicon)
+                thumbButtonPlayPause.Icon = Icon.FromHandle(My.Resources.pause.GetHicon)
                 thumbButtonPlayPause.Tooltip = ToolStripButtonPlayPause.Text
             End If
         End If
@@ -690,7 +686,7 @@ Partial Public Class main_form
             ToolStripButtonPlayPause.Image = My.Resources.play
             ToolStripButtonPlayPause.Text = LanguageManager.GetLanguageString(101)
             If UseTaskToolBar Then
-                thumbButtonPlayPause.Icon = Icon.FromHandle(DirectCast(My.Resources.play, Bitmap).GetHicon)
+                thumbButtonPlayPause.Icon = Icon.FromHandle(My.Resources.play.GetHicon)
                 thumbButtonPlayPause.Tooltip = ToolStripButtonPlayPause.Text
             End If
         End If

@@ -216,11 +216,11 @@ Partial Public Class main_form
         'possibilità di muovere il form trascinandolo col mouse premendo il tasto sinistro del mouse
         If e.Button = Windows.Forms.MouseButtons.Left And Me.FormBorderStyle = FormBorderStyle.Sizable Then
             Me.Capture = False
-            ' Message &HA1 with hit-test 2 is the Win32 non-client left-button-down on the
+            ' WM_NCLBUTTONDOWN with HTCAPTION is the Win32 non-client left-button-down on the
             ' caption, so DefWndProc starts a normal window move. Capture is released first so the
             ' default window procedure gets the mouse.
-            Dim m As Message = Message.Create(Me.Handle, &HA1, _
-               New IntPtr(2), IntPtr.Zero)
+            Dim m As Message = Message.Create(Me.Handle, WM_NCLBUTTONDOWN, _
+               New IntPtr(HTCAPTION), IntPtr.Zero)
             DefWndProc(m)
         End If
     End Sub
@@ -348,7 +348,7 @@ Partial Public Class main_form
                 myImageCodecInfo = myImageCodecInfos(1)
                 myEncoder = System.Drawing.Imaging.Encoder.Quality
                 myEncoderParameters = New System.Drawing.Imaging.EncoderParameters(1)
-                myEncoderParameter = New System.Drawing.Imaging.EncoderParameter(myEncoder, (CType(CLng(QualityForm.TrackBar1.Value * 5), Long)))
+                myEncoderParameter = New System.Drawing.Imaging.EncoderParameter(myEncoder, CLng(QualityForm.TrackBar1.Value * 5))
                 myEncoderParameters.Param(0) = myEncoderParameter
                 PictureBox2.Image.Save(SaveFileDialog1.FileName, myImageCodecInfo, myEncoderParameters)
             Case 2
@@ -429,7 +429,7 @@ esci:
                     myImageCodecInfo = myImageCodecInfos(1)
                     myEncoder = System.Drawing.Imaging.Encoder.Quality
                     myEncoderParameters = New System.Drawing.Imaging.EncoderParameters(1)
-                    myEncoderParameter = New System.Drawing.Imaging.EncoderParameter(myEncoder, (CType(CLng(QualityForm.TrackBar1.Value * 5), Long)))
+                    myEncoderParameter = New System.Drawing.Imaging.EncoderParameter(myEncoder, CLng(QualityForm.TrackBar1.Value * 5))
                     myEncoderParameters.Param(0) = myEncoderParameter
                     PictureBox2.Image.Save(filename & "_" & i & ".jpg", myImageCodecInfo, myEncoderParameters)
                 Case 2

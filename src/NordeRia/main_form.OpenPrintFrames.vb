@@ -401,9 +401,7 @@ Partial Public Class main_form
             ' direction.
             If CInt(gif.Width * Zoom) > PictureBox1.Width Or CInt(gif.Height * Zoom) > PictureBox1.Height Then
 
-                Dim myIcon As Icon
-                myIcon = My.Resources.open_hand
-                PictureBox1.Cursor = New Cursor(myIcon.Handle)
+                PictureBox1.Cursor = New Cursor(My.Resources.open_hand.Handle)
             Else
 
                 PictureBox1.Cursor = Cursors.Arrow
@@ -415,9 +413,7 @@ Partial Public Class main_form
         If gif IsNot Nothing Then
             If CInt(gif.Width * Zoom) > PictureBox1.Width Or CInt(gif.Height * Zoom) > PictureBox1.Height Then
 
-                Dim myIcon As Icon
-                myIcon = My.Resources.open_hand
-                PictureBox1.Cursor = New Cursor(myIcon.Handle)
+                PictureBox1.Cursor = New Cursor(My.Resources.open_hand.Handle)
             Else
 
                 PictureBox1.Cursor = Cursors.Arrow
