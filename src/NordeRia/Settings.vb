@@ -455,11 +455,11 @@ End Sub
 
         Me.LinkLabel1.Text = LanguageManager.GetLanguageString(146)
 
-        Dim jumlistcase As Integer = 0
+        Dim jumpListCase As Integer = 0
 
         If WindowsVersion <= 60 Then
             ComboBox2.Enabled = False
-            jumlistcase = 1
+            jumpListCase = 1
         End If
 
         ' The per-user Classes key is read first. HKEY_CLASSES_ROOT is only consulted when the
@@ -467,13 +467,13 @@ End Sub
         If Not My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Classes\.gif", "", Nothing) = Nothing Then
             ActualAssociation = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\Classes\.gif", "", Nothing)
 
-            ' jumlistcase selects Label6: 1 means version 60 or lower, 2 means version 61 or
+            ' jumpListCase selects Label6: 1 means version 60 or lower, 2 means version 61 or
             ' higher without the 7GIF association, and 3 means version 61 or higher with it. With
             ' 0, Label6 keeps its current text.
             If ActualAssociation = "7GIF" Then
                 If WindowsVersion >= 61 Then
                     ComboBox2.Enabled = True
-                    jumlistcase = 3
+                    jumpListCase = 3
                 End If
 
                 Label2.Text = LanguageManager.GetLanguageString(162)
@@ -489,7 +489,7 @@ End Sub
                 ComboBox2.Enabled = False
 
                 If WindowsVersion >= 61 Then
-                    jumlistcase = 2
+                    jumpListCase = 2
                 End If
 
                 ButtonAssociate.Text = LanguageManager.GetLanguageString(168)
@@ -508,18 +508,18 @@ End Sub
             End If
             ButtonAssociate.Text = LanguageManager.GetLanguageString(168)
             If WindowsVersion >= 61 Then
-                jumlistcase = 2
+                jumpListCase = 2
             End If
         Else
             ButtonAssociate.Text = LanguageManager.GetLanguageString(168)
             Label2.Text = LanguageManager.GetLanguageString(167)
             ButtonResetPrev.Enabled = False
             If WindowsVersion >= 61 Then
-                jumlistcase = 2
+                jumpListCase = 2
             End If
         End If
 
-        Select Case jumlistcase
+        Select Case jumpListCase
             Case 1
                 Label6.Text = LanguageManager.GetLanguageString(169)
             Case 2

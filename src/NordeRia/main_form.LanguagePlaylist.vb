@@ -138,7 +138,7 @@ Partial Public Class main_form
     End Sub
 
     Private Sub ToolStripMenuItemDelete_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripMenuItemDelete.Click
-        Dim d As Boolean = True
+        Dim removeEntry As Boolean = True
 
         If File.Exists(FileOpen) Then
             Try
@@ -146,12 +146,12 @@ Partial Public Class main_form
             Catch ex As Exception
                 ' With UIOption.AllDialogs the user can cancel the recycle-bin prompt, which
                 ' raises an exception here; the entry then stays in the playlist. A file that is
-                ' already gone leaves d True, so only its entry is dropped.
-                d = False
+                ' already gone leaves removeEntry True, so only its entry is dropped.
+                removeEntry = False
             End Try
         End If
 
-        If d = True Then
+        If removeEntry = True Then
             ' Playlist_Names.Items, Playlist_Paths, Playlist_Sizes and Playlist_Dates are parallel
             ' lists, so every add, remove, move and sort must touch all four at the same index or
             ' entries stop matching their file.
