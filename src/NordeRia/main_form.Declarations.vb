@@ -1,7 +1,6 @@
 Option Explicit On
 Imports System.Runtime.CompilerServices
 Imports System.Timers
-Imports Microsoft.WindowsAPICodePack.Dialogs
 Imports Microsoft.VisualBasic.ApplicationServices
 
 
