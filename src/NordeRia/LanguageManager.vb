@@ -351,7 +351,7 @@ Public Class LanguageManager
             ' in full.
             Dim value As New System.Text.StringBuilder(511)
             ' The key is "s" followed by the code, so code 180 reads s180.
-            main_form.GetPrivateProfileString("strings", "s" & string_code, "", value, value.Capacity, Lang_File.ToString)
+            main_form.GetPrivateProfileString("strings", "s" & string_code, "", value, value.Capacity, Lang_File)
             ' Only these codes get the line-break conversion. Any other text from a file keeps a
             ' literal "\n".
             If string_code = 150 Or string_code = 151 Or string_code = 194 Then

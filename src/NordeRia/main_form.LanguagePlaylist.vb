@@ -168,8 +168,8 @@ Partial Public Class main_form
                     PlayingIndex -= 1
                 End If
 
-                If File.Exists(Playlist_Paths(PlayingIndex).ToString) Then
-                    OpenGIF(Playlist_Paths(PlayingIndex).ToString, True)
+                If File.Exists(Playlist_Paths(PlayingIndex)) Then
+                    OpenGIF(Playlist_Paths(PlayingIndex), True)
                 Else
                     CloseToolStripMenuItem_Click(Me, e)
                 End If
@@ -212,8 +212,8 @@ Partial Public Class main_form
                         index = Playlist_Names.SelectedIndex
                     End If
 
-                    If File.Exists(Playlist_Paths(index).ToString) Then
-                        OpenGIF(Playlist_Paths(index).ToString, True)
+                    If File.Exists(Playlist_Paths(index)) Then
+                        OpenGIF(Playlist_Paths(index), True)
                     End If
                 End If
             End If
@@ -395,7 +395,7 @@ Partial Public Class main_form
                 Playlist_Names.Items.RemoveAt(index)
                 Playlist_Names.Items.Insert(index - 1, s1)
 
-                s1 = Playlist_Paths(index).ToString
+                s1 = Playlist_Paths(index)
                 Playlist_Paths.RemoveAt(index)
                 Playlist_Paths.Insert(index - 1, s1)
 
@@ -435,7 +435,7 @@ Partial Public Class main_form
                 Playlist_Names.Items.RemoveAt(index)
                 Playlist_Names.Items.Insert(index + 1, s1)
 
-                s1 = Playlist_Paths(index).ToString
+                s1 = Playlist_Paths(index)
                 Playlist_Paths.RemoveAt(index)
                 Playlist_Paths.Insert(index + 1, s1)
 
@@ -515,7 +515,7 @@ Partial Public Class main_form
         Dim MaxIndex As Integer = Playlist_Names.Items.Count - 1
 
         For i As Integer = 0 To MaxIndex
-            playlistitems.Add(New Tuple(Of String, String, Integer, DateTime)(Playlist_Names.Items(i).ToString, Playlist_Paths(i).ToString, Playlist_Sizes(i), Playlist_Dates(i)))
+            playlistitems.Add(New Tuple(Of String, String, Integer, DateTime)(Playlist_Names.Items(i).ToString, Playlist_Paths(i), Playlist_Sizes(i), Playlist_Dates(i)))
         Next
 
         Select Case ListToSort
@@ -562,8 +562,8 @@ Partial Public Class main_form
 
     Private Sub Playlist_Names_DoubleClick(sender As Object, e As System.EventArgs) Handles Playlist_Names.DoubleClick
         ' AndAlso stops Playlist_Paths from being indexed with -1 when nothing is selected.
-        If Playlist_Names.Items.Count > 0 AndAlso Playlist_Names.SelectedIndex > -1 AndAlso File.Exists(Playlist_Paths(Playlist_Names.SelectedIndex).ToString) Then
-            OpenGIF(Playlist_Paths(Playlist_Names.SelectedIndex).ToString, True)
+        If Playlist_Names.Items.Count > 0 AndAlso Playlist_Names.SelectedIndex > -1 AndAlso File.Exists(Playlist_Paths(Playlist_Names.SelectedIndex)) Then
+            OpenGIF(Playlist_Paths(Playlist_Names.SelectedIndex), True)
         End If
     End Sub
 

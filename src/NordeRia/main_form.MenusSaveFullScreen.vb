@@ -15,10 +15,10 @@ Partial Public Class main_form
         Dim FilePath As String
         Dim FileIndex As Integer
         If idx = 0 Then ' cancello l'ultimo della lista
-            FilePath = Playlist_Paths(Playlist_Names.Items.Count - 1).ToString
+            FilePath = Playlist_Paths(Playlist_Names.Items.Count - 1)
             FileIndex = Playlist_Names.Items.Count - 1
         Else
-            FilePath = Playlist_Paths(idx - 1).ToString
+            FilePath = Playlist_Paths(idx - 1)
             FileIndex = idx - 1
         End If
         ' The scan starts at s = 2 because idx - 1 was already tried, and stops after one lap of
@@ -30,10 +30,10 @@ Partial Public Class main_form
             Do While trovato = False And s < Playlist_Names.Items.Count
                 s += 1
                 If idx - s < 0 Then
-                    FilePath = Playlist_Paths(Playlist_Names.Items.Count + idx - s).ToString
+                    FilePath = Playlist_Paths(Playlist_Names.Items.Count + idx - s)
                     FileIndex = Playlist_Names.Items.Count + idx - s
                 Else
-                    FilePath = Playlist_Paths(idx - s).ToString
+                    FilePath = Playlist_Paths(idx - s)
                     FileIndex = idx - s
                 End If
                 If System.IO.File.Exists(FilePath) Then

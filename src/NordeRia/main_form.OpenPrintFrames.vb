@@ -623,10 +623,10 @@ Partial Public Class main_form
         Dim NewIndex As Integer
         ' Moving past the last entry wraps to the first one.
         If index = Playlist_Names.Items.Count - 1 Then
-            FileToBeOpened = Playlist_Paths(0).ToString
+            FileToBeOpened = Playlist_Paths(0)
             NewIndex = 0
         Else
-            FileToBeOpened = Playlist_Paths(index + 1).ToString
+            FileToBeOpened = Playlist_Paths(index + 1)
             NewIndex = index + 1
         End If
         ' Entries whose files no longer exist on disk are skipped, for one lap of the list at most.
@@ -637,10 +637,10 @@ Partial Public Class main_form
             While Not File.Exists(FileToBeOpened) And n < Playlist_Names.Items.Count
                 n += 1
                 If index + n > Playlist_Names.Items.Count - 1 Then
-                    FileToBeOpened = Playlist_Paths(index + n - Playlist_Names.Items.Count).ToString
+                    FileToBeOpened = Playlist_Paths(index + n - Playlist_Names.Items.Count)
                     NewIndex = index + n - Playlist_Names.Items.Count
                 Else
-                    FileToBeOpened = Playlist_Paths(index + n).ToString
+                    FileToBeOpened = Playlist_Paths(index + n)
                     NewIndex = index + n
 
                 End If
