@@ -530,9 +530,9 @@ Partial Public Class main_form
                 While n > 1
                     n -= 1
                     Dim k As Integer = rng.Next(n + 1)
-                    ' The item at k is copied before playlistitems(k) is overwritten, so the swap
+                    ' The item at k is kept before playlistitems(k) is overwritten, so the swap
                     ' does not lose it.
-                    Dim value As New Tuple(Of String, String, Integer, DateTime)(playlistitems(k).Item1, playlistitems(k).Item2, playlistitems(k).Item3, playlistitems(k).Item4)
+                    Dim value As Tuple(Of String, String, Integer, DateTime) = playlistitems(k)
                     playlistitems(k) = playlistitems(n)
                     playlistitems(n) = value
                 End While
